@@ -303,7 +303,8 @@ Namespace Janus.Windows.GridEX
 
         ''' <summary>Reads the rows of the data source again.</summary>
         Public Sub Refetch()
-            If DataSource IsNot Nothing Then
+            ' Before the grid has a binding context it has read nothing yet, and reads the rows when shown.
+            If DataSource IsNot Nothing AndAlso BindingContext IsNot Nothing Then
                 CType(BindingContext(DataSource, DataMember), CurrencyManager).Refresh()
             End If
         End Sub

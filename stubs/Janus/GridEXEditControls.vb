@@ -57,9 +57,18 @@ Namespace Janus.Windows.GridEX.EditControls
             End Get
             Set(value As TextAlignment)
                 Allineamento = value
-                TextAlign = If(value = TextAlignment.Near, HorizontalAlignment.Left, If(value = TextAlignment.Center, HorizontalAlignment.Center, HorizontalAlignment.Right))
+                Allinea()
             End Set
         End Property
+
+        ' The button covers the right edge of the box, so with a button the text stays on the left.
+        Private Sub Allinea()
+            If Bottone IsNot Nothing OrElse Allineamento = TextAlignment.Near Then
+                TextAlign = HorizontalAlignment.Left
+            Else
+                TextAlign = If(Allineamento = TextAlignment.Center, HorizontalAlignment.Center, HorizontalAlignment.Right)
+            End If
+        End Sub
 
         ''' <summary>The number shown; a whole number when ValueType is Int32/Integer.</summary>
         Public Property Value As Object
@@ -136,6 +145,7 @@ Namespace Janus.Windows.GridEX.EditControls
                     Controls.Add(Bottone)
                     ButtonImage = Immagine
                 End If
+                Allinea()
             End Set
         End Property
 
