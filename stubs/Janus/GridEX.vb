@@ -396,10 +396,13 @@ Namespace Janus.Windows.GridEX
         End Sub
 
         ' A click on a check box is committed at once, so CheckState reads it.
-        Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
-            MyBase.OnCurrentCellDirtyStateChanged(e)
-            If IsCurrentCellDirty AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.OwningColumn Is ColonnaSpunta Then
-                CommitEdit(DataGridViewDataErrorContexts.Commit)
+        Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
+            MyBase.OnCellContentClick(e)
+            If e.RowIndex >= 0 AndAlso ColonnaSpunta IsNot Nothing AndAlso e.ColumnIndex = ColonnaSpunta.Index Then
+                Dim cella As DataGridViewCell = Rows(e.RowIndex).Cells(e.ColumnIndex)
+                Dim spuntata As Boolean = CBool(cella.EditedFormattedValue)
+                EndEdit()
+                If Not Object.Equals(cella.Value, spuntata) Then cella.Value = spuntata
             End If
         End Sub
 
