@@ -71,7 +71,7 @@ Partial Public Class frmModello
         ' quotes are doubled so that an apostrophe stays inside the string literal.
         rstRiempiLista.Open("SELECT * FROM CORRISPETTIVO WHERE PartitaIVA='" & Replace(PartitaIVA, "'", "''") & "' AND IdDispositivo='" & Replace(IdDispositivo, "'", "''") & "' AND Giorno>=#" & Format(DataIPeriodo, "MM/dd/yyyy") & "# AND Giorno<=#" & Format(DataFPeriodo, "MM/dd/yyyy") & "# ORDER BY Giorno", Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockReadOnly)
         daRiempiLista = New OleDb.OleDbDataAdapter
-        daRiempiLista.Fill(dtsCorrispettivi, rstRiempiLista, "CORRISPETTIVO")
+        rstRiempiLista.Fill(dtsCorrispettivi, "CORRISPETTIVO")
         rptcListaCorrispettivi.SetDataBinding(dtsCorrispettivi, "CORRISPETTIVO")
         rptcListaCorrispettivi.Refresh()
 

@@ -69,7 +69,7 @@ Public Class frmTabelleCodiciIVA
 
         objDatiEsistenti.Open("SELECT * FROM CODICIIVABPOINT ORDER BY Codice", Base, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         ' The DataSet table name must match the member name passed to SetDataBinding.
-        CmdDatiEsistenti.Fill(dsDatiEsistenti, objDatiEsistenti, "CODICIIVABPOINT")
+        objDatiEsistenti.Fill(dsDatiEsistenti, "CODICIIVABPOINT")
         rptcListaTabella.SetDataBinding(dsDatiEsistenti, "CODICIIVABPOINT")
         rptcListaTabella.Refetch()
 
