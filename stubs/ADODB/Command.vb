@@ -13,7 +13,7 @@ Namespace ADODB
         End Function
 
         Public Function Execute(Optional ByRef RecordsAffected As Object = Nothing, Optional ByRef Parameters As Object = Nothing, Optional Options As Integer = -1) As Recordset
-            If ActiveConnection Is Nothing Then Throw Errore(ErrGenerico, "The connection cannot be used to perform this operation. It is either closed or invalid in this context.")
+            If ActiveConnection Is Nothing Then Throw Errore(ErrConnessione, "The connection cannot be used to perform this operation. It is either closed or invalid in this context.")
             Return ActiveConnection.Esegui(CommandText, Me.Parameters.Valori(), RecordsAffected)
         End Function
     End Class

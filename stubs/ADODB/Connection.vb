@@ -21,7 +21,7 @@ Namespace ADODB
             If ConnectionString <> "" Then Me.ConnectionString = ConnectionString
             Close()
             Dim Origine As Match = Regex.Match(Me.ConnectionString, "(?:^|;)\s*Data Source\s*=\s*([^;]*)", RegexOptions.IgnoreCase)
-            If Not Origine.Success Then Throw Errore(ErrGenerico, "Provider cannot be found. It may not be properly installed.")
+            If Not Origine.Success Then Throw Errore(ErrProvider, "Provider cannot be found. It may not be properly installed.")
             ' Native code does not see MONO_IOMAP, so the Windows separators are mapped here.
             Dim Percorso As String = Origine.Groups(1).Value.Trim().Replace("\"c, "/"c)
             If Not File.Exists(Percorso) Then Throw Errore(ErrGenerico, "Could not find file '" & Percorso & "'.")

@@ -10,8 +10,12 @@ Namespace ADODB
     Friend Module Jet
 
         ' HRESULTs ADO and Jet raise, so Err.Number reads as it did with Access.
-        Friend Const ErrGenerico As Integer = -2147467259            ' E_FAIL
-        Friend Const ErrSintassi As Integer = -2147217900            ' syntax error in SQL
+        Friend Const ErrGenerico As Integer = -2147467259            ' E_FAIL: file missing, locked or unreadable
+        Friend Const ErrSintassi As Integer = -2147217900            ' error in the SQL text
+        Friend Const ErrTipo As Integer = -2147217913                ' data type mismatch in criteria
+        Friend Const ErrProvider As Integer = -2146824582            ' 3706: provider not found
+        Friend Const ErrArgomenti As Integer = -2146825287           ' 3001: arguments of the wrong type
+        Friend Const ErrConnessione As Integer = -2146824579         ' 3709: no usable connection
         Friend Const ErrTabellaMancante As Integer = -2147217865     ' table not found
         Friend Const ErrParametriMancanti As Integer = -2147217904   ' unknown column name
         Friend Const ErrDatiNonValidi As Integer = -2147217887       ' value the field cannot take
@@ -28,17 +32,20 @@ Namespace ADODB
         End Function
 
         ''' <summary>
-        ''' Maps a SQLite failure to the error Jet gave for the same fault.
+        ''' Maps a SQLite failure to the error Jet gave for the same fault: faults of the statement
+        ''' get the statement errors, faults of the file (locked, unreadable) E_FAIL.
         ''' </summary>
         Friend Function ErroreSqlite(ex As Exception, Sql As String) As COMException
-            Dim Numero As Integer = ErrGenerico
+            Dim Numero As Integer = ErrSintassi
             Dim Testo As String = ex.Message
             If Testo.Contains("no such table") Then
                 Numero = ErrTabellaMancante
             ElseIf Testo.Contains("no such column") Then
                 Numero = ErrParametriMancanti
-            ElseIf Testo.Contains("syntax error") Then
-                Numero = ErrSintassi
+            ElseIf Testo.Contains("mismatch") Then
+                Numero = ErrTipo
+            ElseIf Regex.IsMatch(Testo, "locked|busy|unable to open|disk|I/O|not a database|readonly|corrupt", RegexOptions.IgnoreCase) Then
+                Numero = ErrGenerico
             End If
             Return Errore(Numero, Testo & " [" & Sql & "]")
         End Function

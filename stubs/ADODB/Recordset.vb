@@ -68,7 +68,7 @@ Namespace ADODB
             Else
                 Sql = CStr(Source)
             End If
-            If Not TypeOf ActiveConnection Is Connection Then Throw Errore(ErrGenerico, "The connection cannot be used to perform this operation. It is either closed or invalid in this context.")
+            If Not TypeOf ActiveConnection Is Connection Then Throw Errore(ErrArgomenti, "The connection cannot be used to perform this operation. It is either closed or invalid in this context.")
             If Not Regex.IsMatch(Sql, "^\s*SELECT\b", RegexOptions.IgnoreCase) Then Sql = "SELECT * FROM " & Sql
             If LockType = LockTypeEnum.adLockUnspecified Then LockType = LockTypeEnum.adLockReadOnly
             Carica(ActiveConnection, Sql, Valori, LockType)
