@@ -185,7 +185,8 @@ Namespace ADODB
                     Using Lettore As SqliteDataReader = Comando.ExecuteReader()
                         If Lettore.Read() Then
                             For J As Integer = 0 To Lettore.FieldCount - 1
-                                Dim I As Integer = Nomi.FindIndex(Function(N) String.Equals(N, Lettore.GetName(J), StringComparison.OrdinalIgnoreCase))
+                                Dim Nome As String = Lettore.GetName(J)
+                                Dim I As Integer = Nomi.FindIndex(Function(N) String.Equals(N, Nome, StringComparison.OrdinalIgnoreCase))
                                 If I >= 0 Then R.Valori(I) = DaSqlite(Lettore.GetValue(J), Tipi(I))
                             Next
                         End If

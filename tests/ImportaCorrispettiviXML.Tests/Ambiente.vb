@@ -3,6 +3,9 @@
 Imports System.IO
 Imports System.Reflection
 
+' Every test works on the program's one connection (Base), so tests run one at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 Friend Module Ambiente
 
     ''' <summary>
