@@ -103,7 +103,7 @@ errori:
                 Me.Close()
                 On Error GoTo 0
 
-            Case "cmdAbout"
+            Case "cmdInformazioniSu"
                 Dim frmAbout As New frmAbout
                 frmAbout.ShowDialog()
 
