@@ -92,9 +92,9 @@ gestioneErrori:
         End If
 
         'Cartella temporanea locale
-        Dim CartellaLocaleTemporanea As String = Environment.GetEnvironmentVariable("TEMP") & "\AbacoApp"
+        Dim CartellaLocaleTemporanea As String = Environment.GetEnvironmentVariable("TEMP") & "\BridaVex"
 
-        ' The whole AbacoApp temp folder is wiped on every run, so nothing may be kept there
+        ' The whole BridaVex temp folder is wiped on every run, so nothing may be kept there
         ' between exports.
         If Directory.Exists(CartellaLocaleTemporanea) = True Then
             Directory.Delete(CartellaLocaleTemporanea, True)

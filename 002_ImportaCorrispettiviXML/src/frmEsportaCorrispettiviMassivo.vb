@@ -117,8 +117,8 @@ Public Class frmEsportaCorrispettiviMassivo
                 liJRow.Cells("LuogoDispositivo").Value = ""
             End If
 
-            If IsDBNull(Tbl1.Fields("JALVEVIO").Value) = False Then
-                liJRow.Cells("JALVEVIO").Value = DaBooleanAX(Tbl1.Fields("JALVEVIO").Value)
+            If IsDBNull(Tbl1.Fields("ABACO").Value) = False Then
+                liJRow.Cells("JALVEVIO").Value = DaBooleanAX(Tbl1.Fields("ABACO").Value)
             Else
                 liJRow.Cells("JALVEVIO").Value = ""
             End If
@@ -145,8 +145,8 @@ Public Class frmEsportaCorrispettiviMassivo
             If IsDBNull(Tbl1.Fields("NRegistro").Value) = False Then
                 liJRow.Cells("NRegistro").Value = Tbl1.Fields("NRegistro").Value
             Else
-                ' When NRegistro is null the row uses "1", and the export then queries with that
-                ' value.
+                ' When NRegistro is null the row uses "1", and the export then writes that
+                ' register number.
                 liJRow.Cells("NRegistro").Value = "1"
             End If
 
@@ -216,10 +216,10 @@ errCaricamento:
             liJRow = rptcLista.GetRow(I)
             If liJRow.CheckState = Janus.Windows.GridEX.RowCheckState.Checked Then
                 Dim Tbl1 As New ADODB.Recordset
-                ' The row's NRegistro, not IdDispositivo, is matched against
+                ' The row's IdDispositivo is matched against
                 ' CORRISPETTIVO.IdDispositivo. Quotes are doubled so the values fit inside SQL
                 ' string literals. Dates are sent as month/day/year.
-                Call Tbl1.Open("SELECT Giorno, Imponibile, Imposta, Aliquota, Natura, RiferimentoNormativo, CodiceIVA, Ricavo1, ImportoRicavo1, Cassa1, ImportoCassa1, Ricavo2, ImportoRicavo2, Cassa2, ImportoCassa2, Ricavo3, ImportoRicavo3, Cassa3, ImportoCassa3, Ricavo4, ImportoRicavo4, Cassa4, ImportoCassa4, Ricavo5, ImportoRicavo5, Cassa5, ImportoCassa5 FROM CORRISPETTIVO WHERE PartitaIVA='" & Replace(CStr(liJRow.Cells("PartitaIVA").Value), "'", "''") & "' AND IdDispositivo='" & Replace(CStr(liJRow.Cells("NRegistro").Value), "'", "''") & "' AND Giorno>=" & DQ(DataIPeriodo, "MM/dd/yyyy") & " AND Giorno<=" & DQ(DataFPeriodo, "MM/dd/yyyy") & "", Base, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
+                Call Tbl1.Open("SELECT Giorno, Imponibile, Imposta, Aliquota, Natura, RiferimentoNormativo, CodiceIVA, Ricavo1, ImportoRicavo1, Cassa1, ImportoCassa1, Ricavo2, ImportoRicavo2, Cassa2, ImportoCassa2, Ricavo3, ImportoRicavo3, Cassa3, ImportoCassa3, Ricavo4, ImportoRicavo4, Cassa4, ImportoCassa4, Ricavo5, ImportoRicavo5, Cassa5, ImportoCassa5 FROM CORRISPETTIVO WHERE PartitaIVA='" & Replace(CStr(liJRow.Cells("PartitaIVA").Value), "'", "''") & "' AND IdDispositivo='" & Replace(CStr(liJRow.Cells("IdDispositivo").Value), "'", "''") & "' AND Giorno>=" & DQ(DataIPeriodo, "MM/dd/yyyy") & " AND Giorno<=" & DQ(DataFPeriodo, "MM/dd/yyyy") & "", Base, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
 
                 ' A message box is shown for each checked company, so several selections mean
                 ' several dialogs.
@@ -287,7 +287,7 @@ errEsportaCSV:
                 If System.IO.File.Exists(ZipDestinazione & "\s2s.zip") Then Kill(ZipDestinazione & "\s2s.zip")
 
                 'cancello la cartella temp
-                StringaZip = Environment.GetEnvironmentVariable("TEMP") & "\JalvevioApp"
+                StringaZip = Environment.GetEnvironmentVariable("TEMP") & "\BridaVex"
                 If System.IO.Directory.Exists(StringaZip) Then
                     System.IO.Directory.Delete(StringaZip, True)
                 End If
