@@ -137,6 +137,10 @@ Namespace Chilkat
                     mLastErrorText = "AppendFiles: cartella non trovata: " & Cartella
                     Return False
                 End If
+                If Filtro.IndexOfAny({"*"c, "?"c}) < 0 AndAlso Not File.Exists(Modello) Then
+                    mLastErrorText = "AppendFiles: file o cartella non trovati: " & Modello
+                    Return False
+                End If
                 Cartella = Path.GetFullPath(Cartella).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
                 Dim Opzione As SearchOption = If(Ricorsivo, SearchOption.AllDirectories, SearchOption.TopDirectoryOnly)
                 For Each NomeFile As String In Directory.GetFiles(Cartella, Filtro, Opzione)
