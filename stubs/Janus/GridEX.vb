@@ -293,7 +293,30 @@ Namespace Janus.Windows.GridEX
             End Get
         End Property
 
-        ' Bound mode.
+        ' Bound mode. The member is kept apart and set after the source, since Mono's grid clears
+        ' its DataMember when DataSource changes.
+
+        Private Membro As String = ""
+
+        Public Shadows Property DataMember As String
+            Get
+                Return Membro
+            End Get
+            Set(value As String)
+                Membro = If(value, "")
+                If MyBase.DataSource IsNot Nothing Then MyBase.DataMember = Membro
+            End Set
+        End Property
+
+        Public Shadows Property DataSource As Object
+            Get
+                Return MyBase.DataSource
+            End Get
+            Set(value As Object)
+                MyBase.DataSource = value
+                If value IsNot Nothing AndAlso MyBase.DataMember <> Membro Then MyBase.DataMember = Membro
+            End Set
+        End Property
 
         Public Sub SetDataBinding(origine As Object, membro As String)
             DataSource = Nothing

@@ -155,10 +155,7 @@ Namespace Janus.Windows.GridEX.EditControls
             End Get
             Set(value As Image)
                 Immagine = value
-                If Bottone IsNot Nothing AndAlso value IsNot Nothing AndAlso value.Width > 1 Then
-                    Bottone.Image = value
-                    Bottone.Text = ""
-                End If
+                If Bottone IsNot Nothing Then Bottone.Image = value
             End Set
         End Property
     End Class
