@@ -33,8 +33,16 @@ Module basRegistrazione
             myprog.StartInfo.UseShellExecute = True
             myprog.Start()
         Catch ex As Exception
-            ' With no program for it, the link is shown so it can be opened by hand.
-            MsgBox("Impossibile aprire " & ILink & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+            ' Where the system does not open it by itself (Mono on Linux), the desktop's opener is
+            ' asked; with none, the link is shown so it can be opened by hand.
+            Try
+                myprog.StartInfo.FileName = "xdg-open"
+                myprog.StartInfo.Arguments = """" & ILink & """"
+                myprog.StartInfo.UseShellExecute = False
+                myprog.Start()
+            Catch ex2 As Exception
+                MsgBox("Impossibile aprire " & ILink & vbCrLf & ex2.Message, MsgBoxStyle.Exclamation)
+            End Try
         End Try
     End Sub
 End Module
