@@ -40,10 +40,10 @@ Friend Module Ambiente
     End Function
 
     ''' <summary>
-    ''' Runs Azione; every message box shown meanwhile is closed at once and its text returned.
-    ''' A timer of this thread ticks inside the box's modal loop and closes it.
+    ''' Runs Azione; every message box shown meanwhile is closed at once with Risposta as its
+    ''' answer and its text returned. A timer of this thread ticks inside the box's modal loop.
     ''' </summary>
-    Function SenzaMessaggi(Azione As Action) As List(Of String)
+    Function SenzaMessaggi(Azione As Action, Optional Risposta As DialogResult = DialogResult.Cancel) As List(Of String)
         Dim Messaggi As New List(Of String)
         Dim Orologio As New Timer With {.Interval = 20}
         AddHandler Orologio.Tick, Sub()
@@ -51,7 +51,7 @@ Friend Module Ambiente
                                           If Finestra.GetType.Name.Contains("MessageBox") AndAlso Finestra.Visible Then
                                               Dim Testo As FieldInfo = Finestra.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                                               Messaggi.Add(If(Testo Is Nothing, Finestra.Text, CStr(Testo.GetValue(Finestra))))
-                                              Finestra.DialogResult = DialogResult.Cancel
+                                              Finestra.DialogResult = Risposta
                                               Finestra.Close()
                                           End If
                                       Next
