@@ -268,6 +268,9 @@ L0:
         If ControllaDati() = True Then
             SalvaAz()
 
+            ' The takings editor opens on the company just saved (a new one has no key set yet).
+            PartitaIVA = txtPartitaIVA.Text
+            IdDispositivo = txtIdDispositivo.Text
             PartitaIVADenominazione = txtDenominazione.Text
             IdDispositivoDenominazione = txtLuogoDispositivo.Text
             ' Set before Close because FormClosing reads it to decide which form to show next.
