@@ -1,4 +1,4 @@
-' The company list (issue jobs 3, 4, 5, 11): frmInputAzienda and the windows it opens, shown as the program shows
+' The company list (jobs 3, 4, 5 and 11 of the plan): frmInputAzienda and the windows it opens, shown as the program shows
 ' them (default instances) and driven through their buttons; the grid and the database are read back.
 Imports System.IO
 Imports Xunit
@@ -8,11 +8,11 @@ Public Class ListaAziendeTests
 
     ' The update check writes these settings of the updater; they are put back as they were after each test.
     Private ReadOnly Impostazioni As String()() = {
-        New String() {"MondoAbacoLiveUpdate", "IMPCORXML", "Priorità"}, New String() {"MondoAbacoLiveUpdate", "Costanti", "PathLiveUpdate"},
+        New String() {"MondoAbacoLiveUpdate", "Costanti", "PathLiveUpdate"},
         New String() {"MondoAbacoLiveUpdate", "InfoProgramma", "NomeProgramma"}, New String() {"MondoAbacoLiveUpdate", "InfoProgramma", "RelProgramma"}}
     Private ReadOnly Valori As New List(Of String)
     Private Const Assente As String = "<assente>"
-    ' The program builds dates from day-first text, as on its users' Italian systems.
+    ' frmStart sets the Italian culture the program's day-first dates rely on; the tests do the same.
     Private ReadOnly Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
     ' The program's default form instances.
     Private Shared ReadOnly Finestre As Global.ImportaCorrispettiviXML.My.MyProject.MyForms = Global.ImportaCorrispettiviXML.My.MyProject.Forms
@@ -21,8 +21,6 @@ Public Class ListaAziendeTests
         For Each I As String() In Impostazioni
             Valori.Add(GetSetting(I(0), I(1), I(2), Assente))
         Next
-        ' Without a priority "0" the check runs once a day, as on a machine where the updater is installed.
-        SaveSetting("MondoAbacoLiveUpdate", "IMPCORXML", "Priorità", "1")
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
         NuovoDatabase()
     End Sub
