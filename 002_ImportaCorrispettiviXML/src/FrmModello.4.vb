@@ -252,7 +252,7 @@ ErroreGestito:
 
 
             ' 2) controllo coerenza dell'imposta in base all'aliquota applicata
-            If (txtImponibile.Value + txtImposta.Value + txtAliquota.Value <> 0) Then
+            If txtImponibile.Value <> 0 Or txtImposta.Value <> 0 Or txtAliquota.Value <> 0 Then
 
                 ' Controllo 00434
                 If Controllo00434(txtAliquota.Value, txtImposta.Value, txtImponibile.Value) = False Then
