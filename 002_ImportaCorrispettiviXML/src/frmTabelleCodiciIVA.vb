@@ -95,7 +95,7 @@ L0:
             ' When this code is marked preferred, clear the flag on every row with the same rate
             ' and nature first, so each rate/nature pair keeps only one preferred code. This row
             ' is cleared too and set again at 559.
-            Base.Execute("UPDATE CODICIIVABPOINT SET Prevalente=0 WHERE P=" & txtP.Value & " AND Natura='" & cmbNatura.SelectedValue & "'")
+            Base.Execute("UPDATE CODICIIVABPOINT SET Prevalente=0 WHERE P=" & ItaToAng(txtP.Value) & " AND Natura='" & cmbNatura.SelectedValue & "'")
         End If
 
         ObjGesTabella.Open("SELECT * FROM CODICIIVABPOINT WHERE Codice='" & Replace(txtCodice.Text, "'", "''") & "'", Base, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
