@@ -560,6 +560,13 @@ Namespace Janus.Windows.GridEX
                 Return New GridEXCell(RigaMadre, chiave)
             End Get
         End Property
+
+        ''' <summary>A cell by the position of its column in the layout.</summary>
+        Default Public ReadOnly Property Item(indice As Integer) As GridEXCell
+            Get
+                Return New GridEXCell(RigaMadre, RigaMadre.GrigliaDellaRiga.Columns(indice).Name)
+            End Get
+        End Property
     End Class
 
     ''' <summary>A cell by column key; in bound mode a field missing from the layout is read from the data row.</summary>
