@@ -224,7 +224,7 @@ Public Class ModelloTests
         GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Controllo, {EventArgs.Empty})
     End Sub
 
-    ' The table opened from the editor's menu: a code loaded by its code, a new preferred one for the same rate saved
+    ' The table opened from the editor's menu: a code loaded by a double click on its row, a new preferred one for the same rate saved
     ' (the old one loses the flag and the editor then proposes the new one), deleted, the list printed.
     <Fact>
     Public Sub LaTabellaCodiciIVACaricaSalvaEliminaEStampa()
@@ -234,8 +234,9 @@ Public Class ModelloTests
             Comando(Modello.uiCommandManagerStandard, "cmdCodiciIVA")
             Dim Tabella As frmTabelleCodiciIVA = Application.OpenForms.OfType(Of frmTabelleCodiciIVA).Single
             Assert.Equal(1, Tabella.rptcListaTabella.RecordCount)
-            Tabella.txtCodice.Text = "122"
-            PerdeFuoco(Tabella.txtCodice)
+            ' A double click on the row loads its code.
+            GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Tabella.rptcListaTabella, {New DataGridViewCellEventArgs(2, 0)})
+            Assert.Equal("122", Tabella.txtCodice.Text)
             Assert.Equal({"Iva 22", "22", "True"}, {Tabella.txtDescrizione.Text, CStr(Tabella.txtP.Value), CStr(Tabella.chkPrevalente.Checked)})
 
             Tabella.txtCodice.Text = "X22"
