@@ -950,8 +950,8 @@ MioErrore:
     Private Sub ScriviLogErrore(ByVal Testo As String)
         Dim wf As System.IO.StreamWriter
 
-        ' Appends and closes on each call, so each message is on disk before the next step, and
-        ' the file grows across runs.
+        ' Appends and closes on each call, so each message is on disk before the next step. The
+        ' export windows delete the file before each export.
         wf = System.IO.File.AppendText(CartellaLocale + "\" + "ErroriDiFile.txt")
 
         wf.WriteLine(Testo)

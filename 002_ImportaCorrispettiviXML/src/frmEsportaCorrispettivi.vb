@@ -102,8 +102,8 @@ gestioneErrori:
         Directory.CreateDirectory(CartellaLocaleTemporanea)
 
 
-        If File.Exists(CartellaLocale & "ErroriDiFile.txt") = True Then
-            Kill(CartellaLocale & "ErroriDiFile.txt")
+        If File.Exists(CartellaLocale & "\ErroriDiFile.txt") = True Then
+            Kill(CartellaLocale & "\ErroriDiFile.txt")
         End If
 
         If File.Exists(CartellaLocaleTemporanea & "\movim") Then

@@ -293,7 +293,7 @@ errEsportaCSV:
                 End If
                 System.IO.Directory.CreateDirectory(StringaZip)
 
-                If System.IO.File.Exists(CartellaLocale & "ErroriDiFile.txt") Then Kill(CartellaLocale & "ErroriDiFile.txt")
+                If System.IO.File.Exists(CartellaLocale & "\ErroriDiFile.txt") Then Kill(CartellaLocale & "\ErroriDiFile.txt")
 
                 If System.IO.File.Exists(StringaZip & "\movim") Then Kill(StringaZip & "\movim")
                 If System.IO.File.Exists(StringaZip & "\ivamov") Then Kill(StringaZip & "\ivamov")
