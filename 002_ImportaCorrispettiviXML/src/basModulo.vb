@@ -65,10 +65,11 @@ Module basModulo
             myprog.StartInfo.UseShellExecute = True
             myprog.Start()
         Catch ex As Exception
-            ' On failure the system "Open with" dialog is shown for the same path. An exception
-            ' there is not caught here.
-            myprog.StartInfo.FileName = "rundll32.exe"
-            myprog.StartInfo.Arguments = "shell32.dll,OpenAs_RunDLL " & ILink
+            ' On failure the system "Open with" dialog is shown for the same path (on Linux, where
+            ' Mono cannot shell-execute a file, the desktop's opener). An exception there is not
+            ' caught here.
+            myprog.StartInfo.FileName = If(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "rundll32.exe")
+            myprog.StartInfo.Arguments = If(Environment.OSVersion.Platform = PlatformID.Unix, """" & ILink & """", "shell32.dll,OpenAs_RunDLL " & ILink)
             myprog.Start()
         End Try
     End Sub
