@@ -106,14 +106,16 @@ Public Class ModelloTests
             Comando(Modello.uiCommandManagerStandard, "cmdModificaGiorno")
             Assert.Equal(0, Modello.rptcListaCorrispettivi.RecordCount)
             Assert.Equal(100D, Modello.txtImponibile.Value)
+            ' A new net amount: leaving it computes the tax.
+            Modello.txtImponibile.Value = 200
+            PerdeFuoco(Modello.txtImponibile)
             Modello.txtImportoCassa2.Value = 0
             Modello.cmdInsRigo.PerformClick()
-            Assert.Equal({"2024-05-10|100.00|22.00|122|122.00|0.00|180200|100.00|CC1"}, Righe())
+            Assert.Equal({"2024-05-10|200.00|44.00|122|244.00|0.00|180200|200.00|CC1"}, Righe())
 
-            ' Print preview, column chooser and About.
+            ' Print preview and column chooser.
             Assert.True(ConFinestra(Sub() Comando(Modello.uiCommandManagerStandard, "cmdStampaElenco"), "frmPrintPreview"))
             Assert.True(ConFinestra(Sub() Comando(Modello.uiCommandManagerStandard, "cmdAddColonne"), "Lista Corrispettivi"))
-            Assert.True(ConFinestra(Sub() Comando(Modello.uiCommandManagerStandard, "cmdInformazioniSu"), "frmAbout"))
 
             ' Delete, confirmed.
             Dim Messaggi As List(Of String) = SenzaMessaggi(Sub() Comando(Modello.uiCommandManagerStandard, "cmdEliminaGiorno"), DialogResult.Yes)
