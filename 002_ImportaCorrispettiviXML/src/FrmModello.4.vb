@@ -369,7 +369,7 @@ ErroreGestito:
     ''' <summary>
     ''' Each listed field recomputes the main cash and revenue amounts as soon as its value changes.
     ''' </summary>
-    Private Sub txtImporti_ValueChanged(sender As Object, e As EventArgs) Handles txtImponibile.ValueChanged, txtImposta.ValueChanged, txtImportoCassa2.ValueChanged, txtImportoCassa5.ValueChanged, txtImportoCassa4.ValueChanged, txtImportoCassa3.ValueChanged, txtImportoRicavo2.ValueChanged, txtImportoRicavo4.ValueChanged, txtImportoRicavo3.ValueChanged
+    Private Sub txtImporti_ValueChanged(sender As Object, e As EventArgs) Handles txtImponibile.ValueChanged, txtImposta.ValueChanged, txtImportoCassa2.ValueChanged, txtImportoCassa5.ValueChanged, txtImportoCassa4.ValueChanged, txtImportoCassa3.ValueChanged, txtImportoRicavo2.ValueChanged, txtImportoRicavo4.ValueChanged, txtImportoRicavo3.ValueChanged, txtImportoRicavo5.ValueChanged
         QuadraImporti()
     End Sub
 
