@@ -89,15 +89,17 @@ Public Class ModelloTests
         Dim Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Dim Modello As frmModello = ApriModello()
         Try
-            ' 122 gross at 22% split by the button; leaving the rate finds the preferred code; cash 2 takes 50.
+            ' 122 gross at 22% split by the button; leaving the rate finds the preferred code; cash 2 and revenue 5 take their share of the main amounts.
             Modello.dtpGiorno.Value = New Date(2024, 5, 10)
             Modello.txtAliquota.Value = 22
             Modello.txtImponibile.Value = 122
             Modello.txtImponibile.Controls.OfType(Of Button).First.PerformClick()
             PerdeFuoco(Modello.txtAliquota)
             Modello.txtImportoCassa2.Value = 50
+            Modello.txtImportoRicavo5.Value = 30
             Assert.Equal("72,00", Modello.lblImportoCassa1.Text)
-            Assert.Equal("100,00", Modello.lblImportoRicavo1.Text)
+            Assert.Equal("70,00", Modello.lblImportoRicavo1.Text)
+            Modello.txtImportoRicavo5.Value = 0
             Modello.cmdInsRigo.PerformClick()
             Assert.Equal({"2024-05-10|100.00|22.00|122|72.00|50.00|180200|100.00|CC1"}, Righe())
             Assert.Equal(1, Modello.rptcListaCorrispettivi.RecordCount)
