@@ -104,6 +104,7 @@ Partial Public Class frmModello
             If Not IsDBNull(Rs.Fields("ContoCassa4").Value) Then CassaAzienda(4) = Rs.Fields("ContoCassa4").Value
 
             If Not IsDBNull(Rs.Fields("ContoRicavo5").Value) Then RicavoAzienda(5) = Rs.Fields("ContoRicavo5").Value
+            If Not IsDBNull(Rs.Fields("ContoCassa5").Value) Then CassaAzienda(5) = Rs.Fields("ContoCassa5").Value
             If Not IsDBNull(Rs.Fields("CentroCosto").Value) Then CentroCostoAzienda = Rs.Fields("CentroCosto").Value
 
             If Not IsDBNull(Rs.Fields("NRegistro").Value) Then NRegistroAzienda = Rs.Fields("NRegistro").Value
