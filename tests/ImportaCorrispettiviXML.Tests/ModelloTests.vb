@@ -15,7 +15,7 @@ Public Class ModelloTests
     Private Shared Function ApriModello() As frmModello
         Cartella = NuovoDatabase()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
-        SalvaAZIENDE("", PIVA, "RT1", "Bar Modello", "", "CC1", 1, True, False, False, True, "220100", "580100", "180100", "", "180200", "", "", "", "", "", "", False, True, False)
+        SalvaAZIENDE("", PIVA, "RT1", "Bar Modello", "", "CC1", 1, True, False, False, True, "220100", "580100", "180100", "", "180200", "", "", "", "", "", "180500", False, True, False)
         Dim Rs As New ADODB.Recordset
         Rs.Open("SELECT * FROM CODICIIVABPOINT", Base, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
         Rs.AddNew()
@@ -89,6 +89,8 @@ Public Class ModelloTests
         Dim Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Dim Modello As frmModello = ApriModello()
         Try
+            ' The company's accounts are proposed.
+            Assert.Equal({"180100", "180200", "180500", "580100"}, {Modello.txtCassa1.Text, Modello.txtCassa2.Text, Modello.txtCassa5.Text, Modello.txtRicavo1.Text})
             ' 122 gross at 22% split by the button; leaving the rate finds the preferred code; cash 2 and revenue 5 take their share of the main amounts.
             Modello.dtpGiorno.Value = New Date(2024, 5, 10)
             Modello.txtAliquota.Value = 22
