@@ -12,20 +12,16 @@ Namespace ADODB
     Public Enum LockTypeEnum
         adLockUnspecified = -1
         adLockReadOnly = 1
-        adLockPessimistic = 2
         adLockOptimistic = 3
-        adLockBatchOptimistic = 4
     End Enum
 
     Public Enum CursorLocationEnum
         adUseServer = 2
-        adUseClient = 3
     End Enum
 
     Public Enum CommandTypeEnum
         adCmdUnspecified = -1
         adCmdText = 1
-        adCmdTable = 2
     End Enum
 
     Public Enum DataTypeEnum
