@@ -181,7 +181,7 @@ Namespace Janus.Windows.UI.CommandBars
             ElseIf tipo = CommandType.Label Then
                 elemento = New ToolStripLabel(testo)
             ElseIf controllo IsNot Nothing Then
-                elemento = New ToolStripControlHost(controllo) With {.AutoSize = False, .Width = controllo.Width, .ToolTipText = testo}
+                elemento = New ToolStripControlHost(controllo) With {.AutoSize = False, .Width = controllo.Width}
             Else
                 Dim immagine As Image = Nothing
                 If ImageList IsNot Nothing AndAlso definizione.ImageIndex >= 0 AndAlso definizione.ImageIndex < ImageList.Images.Count Then
@@ -199,7 +199,7 @@ Namespace Janus.Windows.UI.CommandBars
                         .DisplayStyle = If(barra IsNot Nothing AndAlso barra.CommandsStyle = CommandStyle.Image AndAlso immagine IsNot Nothing,
                             ToolStripItemDisplayStyle.Image, ToolStripItemDisplayStyle.ImageAndText)}
                 End If
-                elemento.ToolTipText = If(If(collegamento.ToolTipText, definizione.ToolTipText), testo)
+                elemento.ToolTipText = If(collegamento.ToolTipText, definizione.ToolTipText)
                 If definizione.Commands.Count = 0 Then
                     AddHandler elemento.Click, Sub() Esegui(definizione, barra)
                 End If
