@@ -94,10 +94,6 @@ Namespace Janus.Windows.UI.CommandBars
 
         Private ReadOnly Elenco As New List(Of UICommand)
 
-        Public Sub Add(comando As UICommand)
-            Elenco.Add(comando)
-        End Sub
-
         Public Sub AddRange(comandi() As UICommand)
             Elenco.AddRange(comandi)
         End Sub
@@ -105,12 +101,6 @@ Namespace Janus.Windows.UI.CommandBars
         Default Public ReadOnly Property Item(chiave As String) As UICommand
             Get
                 Return Elenco.Find(Function(c) String.Equals(c.Key, chiave, StringComparison.OrdinalIgnoreCase))
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(indice As Integer) As UICommand
-            Get
-                Return Elenco(indice)
             End Get
         End Property
 

@@ -93,18 +93,6 @@ Namespace Janus.Windows.EditControls
         Public Sub Clear()
             Combo.ElementiBase.Clear()
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Combo.ElementiBase.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(indice As Integer) As UIComboBoxItem
-            Get
-                Return CType(Combo.ElementiBase(indice), UIComboBoxItem)
-            End Get
-        End Property
     End Class
 
     <DesignerCategory("Code")>

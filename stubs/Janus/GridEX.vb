@@ -477,12 +477,6 @@ Namespace Janus.Windows.GridEX
                 Return Elementi(indice)
             End Get
         End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Elementi.Count
-            End Get
-        End Property
     End Class
 
     Public Class GridEXRow
@@ -505,12 +499,6 @@ Namespace Janus.Windows.GridEX
         Public ReadOnly Property RowType As RowType
             Get
                 Return RowType.Record
-            End Get
-        End Property
-
-        Public ReadOnly Property RowIndex As Integer
-            Get
-                Return Riga.Index
             End Get
         End Property
 
@@ -537,15 +525,6 @@ Namespace Janus.Windows.GridEX
             Dim elemento = TryCast(Riga.DataBoundItem, IEditableObject)
             If elemento IsNot Nothing Then elemento.EndEdit()
         End Sub
-
-        Public Sub Delete()
-            Dim vista = TryCast(Riga.DataBoundItem, DataRowView)
-            If vista IsNot Nothing Then
-                vista.Delete()
-            Else
-                Griglia.Rows.Remove(Riga)
-            End If
-        End Sub
     End Class
 
     Public Class GridEXCellCollection
@@ -558,6 +537,13 @@ Namespace Janus.Windows.GridEX
         Default Public ReadOnly Property Item(chiave As String) As GridEXCell
             Get
                 Return New GridEXCell(RigaMadre, chiave)
+            End Get
+        End Property
+
+        ''' <summary>The cell of the layout's column at that position.</summary>
+        Default Public ReadOnly Property Item(indice As Integer) As GridEXCell
+            Get
+                Return New GridEXCell(RigaMadre, RigaMadre.GrigliaDellaRiga.Columns(indice).Name)
             End Get
         End Property
     End Class

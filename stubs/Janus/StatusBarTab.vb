@@ -37,7 +37,7 @@ Namespace Janus.Windows.UI.StatusBar
             Next
         End Sub
 
-        Public Sub Add(pannello As UIStatusBarPanel)
+        Private Sub Add(pannello As UIStatusBarPanel)
             Elenco.Add(pannello)
             Barra.Items.Add(pannello.Elemento)
         End Sub
@@ -45,18 +45,6 @@ Namespace Janus.Windows.UI.StatusBar
         Default Public ReadOnly Property Item(chiave As String) As UIStatusBarPanel
             Get
                 Return Elenco.Find(Function(p) String.Equals(p.Key, chiave, StringComparison.OrdinalIgnoreCase))
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(indice As Integer) As UIStatusBarPanel
-            Get
-                Return Elenco(indice)
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Elenco.Count
             End Get
         End Property
     End Class
@@ -239,27 +227,6 @@ Namespace Janus.Windows.UI.Tab
         Public Sub AddRange(pagine() As UITabPage)
             Schede.PagineBase.AddRange(pagine)
         End Sub
-
-        Default Public ReadOnly Property Item(chiave As String) As UITabPage
-            Get
-                For Each p As UITabPage In Schede.PagineBase
-                    If String.Equals(p.Key, chiave, StringComparison.OrdinalIgnoreCase) Then Return p
-                Next
-                Return Nothing
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(indice As Integer) As UITabPage
-            Get
-                Return CType(Schede.PagineBase(indice), UITabPage)
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Schede.PagineBase.Count
-            End Get
-        End Property
     End Class
 
     <DesignerCategory("Code")>
