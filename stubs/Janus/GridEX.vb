@@ -516,6 +516,16 @@ Namespace Janus.Windows.GridEX
             End Set
         End Property
 
+        ''' <summary>Removes the row (in bound mode its data row, which leaves the list).</summary>
+        Public Sub Delete()
+            Dim vista = TryCast(Riga.DataBoundItem, DataRowView)
+            If vista IsNot Nothing Then
+                vista.Delete()
+            Else
+                Griglia.Rows.Remove(Riga)
+            End If
+        End Sub
+
         Public Sub BeginEdit()
             Dim elemento = TryCast(Riga.DataBoundItem, IEditableObject)
             If elemento IsNot Nothing Then elemento.BeginEdit()

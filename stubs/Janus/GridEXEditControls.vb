@@ -26,7 +26,7 @@ Namespace Janus.Windows.GridEX.EditControls
         Private Valore As Decimal
         Private Cifre As Integer = 2
         Private StileBottone As EditButtonStyle = EditButtonStyle.NoButton
-        Private Bottone As Button
+        Private Bottone As BottoneDellaCasella
         Private Immagine As Image
         Private Allineamento As TextAlignment = TextAlignment.Far
 
@@ -138,7 +138,7 @@ Namespace Janus.Windows.GridEX.EditControls
                     If Bottone IsNot Nothing Then Controls.Remove(Bottone)
                     Bottone = Nothing
                 ElseIf Bottone Is Nothing Then
-                    Bottone = New Button With {.Dock = DockStyle.Right, .Width = 18, .Cursor = Cursors.Default, .TabStop = False,
+                    Bottone = New BottoneDellaCasella With {.Dock = DockStyle.Right, .Width = 18, .Cursor = Cursors.Default, .TabStop = False,
                         .FlatStyle = FlatStyle.Flat, .Text = If(value = EditButtonStyle.Combo, "▼", "..."), .Font = New Font(Font.FontFamily, 6)}
                     Bottone.FlatAppearance.BorderSize = 0
                     AddHandler Bottone.Click, Sub(s, ev) RaiseEvent ButtonClick(Me, EventArgs.Empty)
@@ -158,6 +158,15 @@ Namespace Janus.Windows.GridEX.EditControls
                 If Bottone IsNot Nothing Then Bottone.Image = value
             End Set
         End Property
+
+        ' The button takes no focus, as a click on it is part of the box (no LostFocus).
+        Private Class BottoneDellaCasella
+            Inherits Button
+
+            Public Sub New()
+                SetStyle(ControlStyles.Selectable, False)
+            End Sub
+        End Class
     End Class
 
 End Namespace
