@@ -136,7 +136,6 @@ Namespace Janus.Windows.GridEX
     <DesignerCategory("Code")>
     Public Class GridEX
         Inherits DataGridView
-        Implements ISupportInitialize
 
         Private ReadOnly TestiPredefiniti As New Dictionary(Of GridEXBuiltInText, String)
         Private ColonnaSpunta As DataGridViewCheckBoxColumn
@@ -442,11 +441,6 @@ Namespace Janus.Windows.GridEX
             MyBase.OnDataError(False, e)
         End Sub
 
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
     End Class
 
     Public Class GridEXSelectedItem
