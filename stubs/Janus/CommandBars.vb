@@ -94,10 +94,6 @@ Namespace Janus.Windows.UI.CommandBars
 
         Private ReadOnly Elenco As New List(Of UICommand)
 
-        Public Sub Add(comando As UICommand)
-            Elenco.Add(comando)
-        End Sub
-
         Public Sub AddRange(comandi() As UICommand)
             Elenco.AddRange(comandi)
         End Sub
@@ -105,12 +101,6 @@ Namespace Janus.Windows.UI.CommandBars
         Default Public ReadOnly Property Item(chiave As String) As UICommand
             Get
                 Return Elenco.Find(Function(c) String.Equals(c.Key, chiave, StringComparison.OrdinalIgnoreCase))
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(indice As Integer) As UICommand
-            Get
-                Return Elenco(indice)
             End Get
         End Property
 
@@ -181,7 +171,7 @@ Namespace Janus.Windows.UI.CommandBars
             ElseIf tipo = CommandType.Label Then
                 elemento = New ToolStripLabel(testo)
             ElseIf controllo IsNot Nothing Then
-                elemento = New ToolStripControlHost(controllo) With {.AutoSize = False, .Width = controllo.Width, .ToolTipText = testo}
+                elemento = New ToolStripControlHost(controllo) With {.AutoSize = False, .Width = controllo.Width}
             Else
                 Dim immagine As Image = Nothing
                 If ImageList IsNot Nothing AndAlso definizione.ImageIndex >= 0 AndAlso definizione.ImageIndex < ImageList.Images.Count Then
@@ -199,7 +189,7 @@ Namespace Janus.Windows.UI.CommandBars
                         .DisplayStyle = If(barra IsNot Nothing AndAlso barra.CommandsStyle = CommandStyle.Image AndAlso immagine IsNot Nothing,
                             ToolStripItemDisplayStyle.Image, ToolStripItemDisplayStyle.ImageAndText)}
                 End If
-                elemento.ToolTipText = If(If(collegamento.ToolTipText, definizione.ToolTipText), testo)
+                elemento.ToolTipText = If(collegamento.ToolTipText, definizione.ToolTipText)
                 If definizione.Commands.Count = 0 Then
                     AddHandler elemento.Click, Sub() Esegui(definizione, barra)
                 End If

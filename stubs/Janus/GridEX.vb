@@ -136,7 +136,6 @@ Namespace Janus.Windows.GridEX
     <DesignerCategory("Code")>
     Public Class GridEX
         Inherits DataGridView
-        Implements ISupportInitialize
 
         Private ReadOnly TestiPredefiniti As New Dictionary(Of GridEXBuiltInText, String)
         Private ColonnaSpunta As DataGridViewCheckBoxColumn
@@ -442,11 +441,6 @@ Namespace Janus.Windows.GridEX
             MyBase.OnDataError(False, e)
         End Sub
 
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
     End Class
 
     Public Class GridEXSelectedItem
@@ -477,12 +471,6 @@ Namespace Janus.Windows.GridEX
                 Return Elementi(indice)
             End Get
         End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Elementi.Count
-            End Get
-        End Property
     End Class
 
     Public Class GridEXRow
@@ -508,12 +496,6 @@ Namespace Janus.Windows.GridEX
             End Get
         End Property
 
-        Public ReadOnly Property RowIndex As Integer
-            Get
-                Return Riga.Index
-            End Get
-        End Property
-
         ''' <summary>The row's check, kept in the layout's CheckBox column.</summary>
         Public Property CheckState As RowCheckState
             Get
@@ -528,6 +510,16 @@ Namespace Janus.Windows.GridEX
             End Set
         End Property
 
+        ''' <summary>Removes the row (in bound mode its data row, which leaves the list).</summary>
+        Public Sub Delete()
+            Dim vista = TryCast(Riga.DataBoundItem, DataRowView)
+            If vista IsNot Nothing Then
+                vista.Delete()
+            Else
+                Griglia.Rows.Remove(Riga)
+            End If
+        End Sub
+
         Public Sub BeginEdit()
             Dim elemento = TryCast(Riga.DataBoundItem, IEditableObject)
             If elemento IsNot Nothing Then elemento.BeginEdit()
@@ -536,15 +528,6 @@ Namespace Janus.Windows.GridEX
         Public Sub EndEdit()
             Dim elemento = TryCast(Riga.DataBoundItem, IEditableObject)
             If elemento IsNot Nothing Then elemento.EndEdit()
-        End Sub
-
-        Public Sub Delete()
-            Dim vista = TryCast(Riga.DataBoundItem, DataRowView)
-            If vista IsNot Nothing Then
-                vista.Delete()
-            Else
-                Griglia.Rows.Remove(Riga)
-            End If
         End Sub
     End Class
 
@@ -558,6 +541,13 @@ Namespace Janus.Windows.GridEX
         Default Public ReadOnly Property Item(chiave As String) As GridEXCell
             Get
                 Return New GridEXCell(RigaMadre, chiave)
+            End Get
+        End Property
+
+        ''' <summary>The cell of the layout's column at that position.</summary>
+        Default Public ReadOnly Property Item(indice As Integer) As GridEXCell
+            Get
+                Return New GridEXCell(RigaMadre, RigaMadre.GrigliaDellaRiga.Columns(indice).Name)
             End Get
         End Property
     End Class
