@@ -95,7 +95,7 @@ Public Class ModelloTests
             Modello.dtpGiorno.Value = New Date(2024, 5, 10)
             Modello.txtAliquota.Value = 22
             Modello.txtImponibile.Value = 122
-            Modello.txtImponibile.Controls.OfType(Of Button).First.PerformClick()
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Modello.txtImponibile.Controls.OfType(Of Button).First, {EventArgs.Empty})
             PerdeFuoco(Modello.txtAliquota)
             Modello.txtImportoCassa2.Value = 50
             Modello.txtImportoRicavo5.Value = 30
