@@ -9,9 +9,10 @@ Public Class ModelloTests
 
     Private Const PIVA As String = "07777777777"
 
-    ' A monthly company with its accounts and a preferred 22% VAT code, opened in the editor (it-IT, as at the start) on May 2024.
+    ' The database folder of the running test (the program logs its errors there).
     Private Shared Cartella As String
 
+    ' A monthly company with its accounts and a preferred 22% VAT code, opened in the editor (it-IT, as at the start) on May 2024.
     Private Shared Function ApriModello() As frmModello
         Cartella = NuovoDatabase()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
