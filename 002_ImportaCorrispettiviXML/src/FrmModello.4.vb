@@ -252,7 +252,7 @@ ErroreGestito:
 
 
             ' 2) controllo coerenza dell'imposta in base all'aliquota applicata
-            If (txtImponibile.Value + txtImposta.Value + txtAliquota.Value <> 0) Then
+            If txtImponibile.Value <> 0 Or txtImposta.Value <> 0 Or txtAliquota.Value <> 0 Then
 
                 ' Controllo 00434
                 If Controllo00434(txtAliquota.Value, txtImposta.Value, txtImponibile.Value) = False Then
@@ -369,7 +369,7 @@ ErroreGestito:
     ''' <summary>
     ''' Each listed field recomputes the main cash and revenue amounts as soon as its value changes.
     ''' </summary>
-    Private Sub txtImporti_ValueChanged(sender As Object, e As EventArgs) Handles txtImponibile.ValueChanged, txtImposta.ValueChanged, txtImportoCassa2.ValueChanged, txtImportoCassa5.ValueChanged, txtImportoCassa4.ValueChanged, txtImportoCassa3.ValueChanged, txtImportoRicavo2.ValueChanged, txtImportoRicavo4.ValueChanged, txtImportoRicavo3.ValueChanged
+    Private Sub txtImporti_ValueChanged(sender As Object, e As EventArgs) Handles txtImponibile.ValueChanged, txtImposta.ValueChanged, txtImportoCassa2.ValueChanged, txtImportoCassa5.ValueChanged, txtImportoCassa4.ValueChanged, txtImportoCassa3.ValueChanged, txtImportoRicavo2.ValueChanged, txtImportoRicavo4.ValueChanged, txtImportoRicavo3.ValueChanged, txtImportoRicavo5.ValueChanged
         QuadraImporti()
     End Sub
 
