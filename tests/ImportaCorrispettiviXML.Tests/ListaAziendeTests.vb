@@ -21,12 +21,13 @@ Public Class ListaAziendeTests
         For Each I As String() In Impostazioni
             Valori.Add(GetSetting(I(0), I(1), I(2), Assente))
         Next
+        ChiudiFinestre()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
         NuovoDatabase()
     End Sub
 
-    ' Leftover windows are disposed so the next test starts from new default instances.
-    Public Sub Dispose() Implements IDisposable.Dispose
+    ' Leftover windows (also of other tests) are disposed, so each test starts from new default instances.
+    Private Shared Sub ChiudiFinestre()
         For Each Finestra As Form In Application.OpenForms.Cast(Of Form).ToList()
             Finestra.Dispose()
         Next
@@ -34,6 +35,10 @@ Public Class ListaAziendeTests
         Finestre.frmGestioneModello = Nothing
         Finestre.frmModello = Nothing
         Finestre.frmEsportaCorrispettiviMassivo = Nothing
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ChiudiFinestre()
         Threading.Thread.CurrentThread.CurrentCulture = Cultura
         For I As Integer = 0 To Impostazioni.Length - 1
             If Valori(I) = Assente Then
