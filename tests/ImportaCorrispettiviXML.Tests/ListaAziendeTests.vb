@@ -193,7 +193,7 @@ Public Class ListaAziendeTests
         Finestre.frmInputAzienda.optLiquidazioneM.PerformClick()
 
         ' The export window is modal: a timer ticking inside its loop picks May 2024, checks both rows, exports into
-        ' Destinazione (the folder dialog answered OK) and closes it.
+        ' Destinazione (the folder dialog, Mono's DialogForm, answered OK) and closes it.
         Dim Elenco As List(Of String) = Nothing
         Dim Fatto As Boolean = False
         Dim Orologio As New Timer With {.Interval = 50}
@@ -222,7 +222,7 @@ Public Class ListaAziendeTests
                                   End Sub
         Orologio.Start()
         Dim Messaggi As List(Of String) = SenzaMessaggi(Sub() Finestre.frmInputAzienda.cmdEsportaMassivo.PerformClick())
-        Orologio.Stop()
+        Orologio.Dispose()
 
         Assert.Equal({"Alfa/RT1", "Beta/RT1"}, Elenco)
         Assert.Equal({"Esportazione files terminata con successo."}, Messaggi)
