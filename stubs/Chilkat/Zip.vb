@@ -19,8 +19,6 @@ Namespace Chilkat
                 Return mPercentDone
             End Get
         End Property
-
-        Public Property Abort As Boolean
     End Class
 
     Public Class Zip
