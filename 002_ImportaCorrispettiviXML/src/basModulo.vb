@@ -69,7 +69,7 @@ Module basModulo
             ' Mono cannot shell-execute a file, the desktop's opener). An exception there is not
             ' caught here.
             myprog.StartInfo.FileName = If(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "rundll32.exe")
-            myprog.StartInfo.Arguments = If(Environment.OSVersion.Platform = PlatformID.Unix, """" & ILink & """", "shell32.dll,OpenAs_RunDLL " & ILink)
+            myprog.StartInfo.Arguments = If(Environment.OSVersion.Platform = PlatformID.Unix, """" & Replace(ILink, "\", "/") & """", "shell32.dll,OpenAs_RunDLL " & ILink)
             myprog.Start()
         End Try
     End Sub

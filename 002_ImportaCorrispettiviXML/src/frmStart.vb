@@ -84,7 +84,7 @@ Public NotInheritable Class frmStart
             End If
 
         End If
-        CartellaLocale = Replace(CartellaDtb, "\DatiIMPCORXML.mdb", "")
+        CartellaLocale = System.IO.Path.GetDirectoryName(CartellaDtb)
         SaveSetting("IMPCORXML", "Costanti", "CartellaLocale", System.IO.Path.GetDirectoryName(CartellaDtb))
 
         PrimoControlloLicenza()
