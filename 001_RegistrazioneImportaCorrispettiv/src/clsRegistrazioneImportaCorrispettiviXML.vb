@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The licence check the start calls: ControlloAttivazione reads the stored key and, when it is not a
 ''' valid licence or the licence nears its expiry, shows the activation or renewal window without
-''' waiting for it. The caller waits on FinitoAttivazione, then asks PresenzaLicenza.
+''' waiting for it. The caller waits on FinitoAttivazione, then asks PresenzaLicenza. An error inside
+''' the check counts as no licence: the window left with no licence, and PresenzaLicenza False.
 ''' </summary>
 Public Class clsRegistrazioneImportaCorrispettiviXML
 
@@ -19,20 +20,26 @@ Public Class clsRegistrazioneImportaCorrispettiviXML
         LicenzaCorretta = False
         GiorniRinnovo = 0
 
-        If LicenzaAnnuale(Giorni) Then
-            LicenzaCorretta = True
-            If Giorni > GiorniPreavviso Then
-                Uscita = True
+        Try
+            If LicenzaAnnuale(Giorni) Then
+                LicenzaCorretta = True
+                If Giorni > GiorniPreavviso Then
+                    Uscita = True
+                Else
+                    ' An expired licence counts only if the renewal window renews it.
+                    GiorniRinnovo = Giorni
+                    LicenzaCorretta = (GiorniRinnovo >= 0)
+                    MostraFinestra(New frmRinnovo)
+                End If
             Else
-                ' An expired licence counts only if the renewal window renews it.
-                GiorniRinnovo = Giorni
-                LicenzaCorretta = (GiorniRinnovo >= 0)
-                MostraFinestra(New frmRinnovo)
+                ' No key, a key awaiting activation, a trial key or a key that is not valid.
+                MostraFinestra(New frmAttivazioneLicenza)
             End If
-        Else
-            ' No key, a key awaiting activation, a trial key or a key that is not valid.
-            MostraFinestra(New frmAttivazioneLicenza)
-        End If
+        Catch ex As Exception
+            StoUscendo = True
+            Uscita = True
+            LicenzaCorretta = False
+        End Try
     End Sub
 
     ''' <summary>
@@ -49,15 +56,19 @@ Public Class clsRegistrazioneImportaCorrispettiviXML
     Public Function PresenzaLicenza() As Boolean
         Dim Giorni As Integer
 
-        If LicenzaCorretta Then
-            PresenzaLicenza = True
-        ElseIf StoUscendo Then
+        Try
+            If LicenzaCorretta Then
+                PresenzaLicenza = True
+            ElseIf StoUscendo Then
+                PresenzaLicenza = False
+            ElseIf LicenzaAnnuale(Giorni) Then
+                PresenzaLicenza = (Giorni >= 0)
+            Else
+                PresenzaLicenza = ProvaInCorso()
+            End If
+        Catch ex As Exception
             PresenzaLicenza = False
-        ElseIf LicenzaAnnuale(Giorni) Then
-            PresenzaLicenza = (Giorni >= 0)
-        Else
-            PresenzaLicenza = ProvaInCorso()
-        End If
+        End Try
     End Function
 
     ''' <summary>
