@@ -34,15 +34,10 @@ Module basRegistrazione
             myprog.Start()
         Catch ex As Exception
             ' Where the system does not open it by itself (Mono on Linux), the desktop's opener is
-            ' asked; with none, the link is shown so it can be opened by hand.
-            Try
-                myprog.StartInfo.FileName = "xdg-open"
-                myprog.StartInfo.Arguments = """" & ILink & """"
-                myprog.StartInfo.UseShellExecute = False
-                myprog.Start()
-            Catch ex2 As Exception
-                MsgBox("Impossibile aprire " & ILink & vbCrLf & ex2.Message, MsgBoxStyle.Exclamation)
-            End Try
+            ' asked. An exception there is not caught here.
+            myprog.StartInfo.FileName = "xdg-open"
+            myprog.StartInfo.Arguments = """" & ILink & """"
+            myprog.Start()
         End Try
     End Sub
 End Module

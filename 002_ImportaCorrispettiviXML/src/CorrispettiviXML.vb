@@ -1,5 +1,5 @@
-' Classi del file dei corrispettivi giornalieri (tracciato COR10) per XmlSerializer: solo i membri che
-' basImportatore legge, più quelli che servono a leggere il tracciato.
+' Classes of the daily takings file (COR10 layout) for XmlSerializer: only the members basImportatore
+' reads. The serializer skips the elements and attributes that have no member here.
 Imports System.Xml.Schema
 Imports System.Xml.Serialization
 
@@ -10,38 +10,12 @@ Imports System.Xml.Serialization
  XmlRoot("DatiCorrispettivi", [Namespace]:="http://ivaservizi.agenziaentrate.gov.it/docs/xsd/corrispettivi/dati/v1.0", IsNullable:=False)>
 Public Class DatiCorrispettiviType
     <XmlElement(Form:=XmlSchemaForm.Unqualified)>
-    Public Trasmissione As TrasmissioneType
-    <XmlElement(Form:=XmlSchemaForm.Unqualified)>
     Public DataOraRilevazione As DateTime
     ''' <summary>
     ''' The DatiRT block: the summaries per rate or nature and the day's totals.
     ''' </summary>
     <XmlElement("DatiRT", Form:=XmlSchemaForm.Unqualified)>
     Public Item As ElencoCorrispettiviType
-    <XmlAttribute()>
-    Public versione As String
-End Class
-
-<XmlType([Namespace]:="http://ivaservizi.agenziaentrate.gov.it/docs/xsd/corrispettivi/dati/v1.0")>
-Public Class TrasmissioneType
-    <XmlElement(Form:=XmlSchemaForm.Unqualified)>
-    Public Progressivo As String
-    <XmlElement(Form:=XmlSchemaForm.Unqualified)>
-    Public Formato As String
-    <XmlElement(Form:=XmlSchemaForm.Unqualified)>
-    Public Dispositivo As DispositivoType
-    <XmlElement(Form:=XmlSchemaForm.Unqualified)>
-    Public CodiceFiscaleEsercente As String
-    <XmlElement(Form:=XmlSchemaForm.Unqualified)>
-    Public PIVAEsercente As String
-End Class
-
-<XmlType([Namespace]:="http://ivaservizi.agenziaentrate.gov.it/docs/xsd/corrispettivi/dati/v1.0")>
-Public Class DispositivoType
-    <XmlElement(Form:=XmlSchemaForm.Unqualified)>
-    Public Tipo As String
-    <XmlElement(Form:=XmlSchemaForm.Unqualified)>
-    Public IdDispositivo As String
 End Class
 
 <XmlType([Namespace]:="http://ivaservizi.agenziaentrate.gov.it/docs/xsd/corrispettivi/dati/v1.0")>
@@ -90,8 +64,6 @@ End Enum
 
 <XmlType([Namespace]:="http://ivaservizi.agenziaentrate.gov.it/docs/xsd/corrispettivi/dati/v1.0")>
 Public Class TotaliType
-    <XmlElement(Form:=XmlSchemaForm.Unqualified)>
-    Public NumeroDocCommerciali As Integer
     <XmlElement(Form:=XmlSchemaForm.Unqualified)>
     Public PagatoContanti As Decimal
     <XmlElement(Form:=XmlSchemaForm.Unqualified)>

@@ -67,7 +67,6 @@ CREATE TABLE CORRISPETTIVO (
     ImportoCassa5 CURRENCY,
     Modificato BIT DEFAULT 0
 );
-CREATE INDEX CORRISPETTIVO_Giorno ON CORRISPETTIVO (PartitaIVA, IdDispositivo, Giorno);
 
 -- VAT codes of the accounting program by rate (P) and nature; Prevalente marks the preferred one.
 CREATE TABLE CODICIIVABPOINT (

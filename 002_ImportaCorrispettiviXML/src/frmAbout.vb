@@ -1,5 +1,5 @@
 ''' <summary>
-''' Finestra "Informazioni su": titolo, versione e copyright del programma, letti dall'assembly.
+''' The "Informazioni su" (About) window: the program's title, version and copyright, read from the assembly.
 ''' </summary>
 Public Class frmAbout
 

@@ -1,6 +1,6 @@
 ''' <summary>
-''' Finestra di attesa dell'esportazione CSV: porta con sé la finestra di scelta del file
-''' (SaveFileDialogCSV); senza pulsante di chiusura, la chiude chi la mostra.
+''' The waiting window of the CSV export: it carries the file dialog (SaveFileDialogCSV); it has no
+''' close button, so whoever shows it closes it.
 ''' </summary>
 Public Class frmAttesaExportCSV
 End Class

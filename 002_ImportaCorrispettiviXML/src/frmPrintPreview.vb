@@ -1,10 +1,9 @@
 Imports System.Drawing.Printing
 
 ''' <summary>
-''' Anteprima di stampa di un documento (per esempio l'elenco di una griglia): Show(documento,
-''' finestra proprietaria, titolo) la apre; da qui il documento si stampa o si chiude l'anteprima.
-''' Senza una stampante installata il documento non si può impaginare: la finestra lo dice al posto
-''' dell'anteprima.
+''' Print preview of a document (such as a grid's list): Show(document, owner window, title) opens it;
+''' from here the document is printed or the preview closed. With no printer installed the document
+''' cannot be laid out, and the window says so in place of the preview.
 ''' </summary>
 Public Class frmPrintPreview
 

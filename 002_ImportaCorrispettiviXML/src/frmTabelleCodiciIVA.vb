@@ -63,7 +63,7 @@ Public Class frmTabelleCodiciIVA
         Enabled = False
         Cursor.Current = Cursors.WaitCursor
 
-        'carico via CmdDatiEsistenti la tabella
+        'carico la tabella dal recordset objDatiEsistenti (Fill)
         CmdDatiEsistenti = New OleDbDataAdapter
         dsDatiEsistenti = New DataSet
 

@@ -19,9 +19,6 @@ Namespace Janus.Windows.UI.CommandBars
     End Enum
 
     Public Enum CommandStyle
-        [Default]
-        Image
-        Text
         ImageAndText
     End Enum
 
@@ -40,8 +37,6 @@ Namespace Janus.Windows.UI.CommandBars
     Public Class UICommand
         Inherits Component
 
-        Private Abilitato As InheritableBoolean = InheritableBoolean.Default
-        Private Visibile As InheritableBoolean = InheritableBoolean.Default
         Friend ReadOnly Elementi As New List(Of ToolStripItem)
 
         Public Sub New(chiave As String)
@@ -58,35 +53,8 @@ Namespace Janus.Windows.UI.CommandBars
         Public Property Shortcut As Shortcut
         Public ReadOnly Property Commands As New UICommandCollection
 
-        Public Property Enabled As InheritableBoolean
-            Get
-                Return Abilitato
-            End Get
-            Set(value As InheritableBoolean)
-                Abilitato = value
-                For Each el As ToolStripItem In Elementi
-                    el.Enabled = IsEnabled
-                Next
-            End Set
-        End Property
-
-        Public ReadOnly Property IsEnabled As Boolean
-            Get
-                Return Abilitato <> InheritableBoolean.False
-            End Get
-        End Property
-
-        Public Property Visible As InheritableBoolean
-            Get
-                Return Visibile
-            End Get
-            Set(value As InheritableBoolean)
-                Visibile = value
-                For Each el As ToolStripItem In Elementi
-                    el.Visible = value <> InheritableBoolean.False
-                Next
-            End Set
-        End Property
+        ''' <summary>No command is ever disabled.</summary>
+        Public ReadOnly Property IsEnabled As Boolean = True
     End Class
 
     Public Class UICommandCollection
@@ -185,17 +153,13 @@ Namespace Janus.Windows.UI.CommandBars
                     Next
                     elemento = voce
                 Else
-                    elemento = New ToolStripButton(testo, immagine) With {
-                        .DisplayStyle = If(barra IsNot Nothing AndAlso barra.CommandsStyle = CommandStyle.Image AndAlso immagine IsNot Nothing,
-                            ToolStripItemDisplayStyle.Image, ToolStripItemDisplayStyle.ImageAndText)}
+                    elemento = New ToolStripButton(testo, immagine)
                 End If
                 elemento.ToolTipText = If(collegamento.ToolTipText, definizione.ToolTipText)
                 If definizione.Commands.Count = 0 Then
                     AddHandler elemento.Click, Sub() Esegui(definizione, barra)
                 End If
             End If
-            elemento.Enabled = definizione.IsEnabled
-            elemento.Visible = definizione.Visible <> InheritableBoolean.False
             definizione.Elementi.Add(elemento)
             Return elemento
         End Function

@@ -5,7 +5,6 @@ Imports System.ComponentModel
 Namespace Janus.Windows.UI
 
     Public Enum VisualStyle
-        Standard
         Office2003
         Office2007
         Office2007Blue
@@ -13,7 +12,6 @@ Namespace Janus.Windows.UI
     End Enum
 
     Public Enum InheritableBoolean
-        [Default]
         [True]
         [False]
     End Enum
@@ -21,11 +19,9 @@ Namespace Janus.Windows.UI
     Public Enum TriState
         Empty
         [True]
-        [False]
     End Enum
 
     Public Enum DropDownAnimation
-        None
         Fade
     End Enum
 
@@ -40,7 +36,6 @@ End Namespace
 Namespace Janus.Windows.UI.Dock
 
     Public Enum PanelVisualStyle
-        Standard
         Office2003
         Office2007
     End Enum
@@ -50,9 +45,7 @@ End Namespace
 Namespace Janus.Windows.CalendarCombo
 
     Public Enum VisualStyle
-        Standard
         Office2003
-        Office2007
     End Enum
 
     Public Class DropDownCalendarSettings

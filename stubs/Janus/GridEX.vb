@@ -13,21 +13,15 @@ Namespace Janus.Windows.GridEX
     End Enum
 
     Public Enum TriState
-        Empty
         [True]
-        [False]
     End Enum
 
     Public Enum VisualStyle
-        Standard
         Office2003
         Office2007
-        Office2010
     End Enum
 
     Public Enum TextAlignment
-        Near
-        Center
         Far
     End Enum
 
@@ -38,8 +32,6 @@ Namespace Janus.Windows.GridEX
 
     Public Enum RowType
         Record
-        GroupHeader
-        TotalRow
     End Enum
 
     Public Enum BoundMode
@@ -48,14 +40,11 @@ Namespace Janus.Windows.GridEX
     End Enum
 
     Public Enum EnterKeyBehavior
-        None
         NextCell
         ControlEnter
     End Enum
 
     Public Enum FilterMode
-        None
-        Automatic
         Excel2007
     End Enum
 
@@ -71,14 +60,10 @@ Namespace Janus.Windows.GridEX
     End Enum
 
     Public Enum GroupTotals
-        [Default]
-        Never
-        Always
         Both
     End Enum
 
     Public Enum TotalRowPosition
-        BottomScrollable
         BottomFixed
     End Enum
 

@@ -9,7 +9,6 @@ Namespace Janus.Windows.GridEX.EditControls
     Public Enum EditButtonStyle
         NoButton
         Combo
-        Ellipsis
     End Enum
 
     <DesignerCategory("Code")>
@@ -28,7 +27,6 @@ Namespace Janus.Windows.GridEX.EditControls
         Private StileBottone As EditButtonStyle = EditButtonStyle.NoButton
         Private Bottone As BottoneDellaCasella
         Private Immagine As Image
-        Private Allineamento As TextAlignment = TextAlignment.Far
 
         Public Event ValueChanged As EventHandler
         Public Event ButtonClick As EventHandler
@@ -51,23 +49,12 @@ Namespace Janus.Windows.GridEX.EditControls
             End Set
         End Property
 
-        Public Property TextAlignment As TextAlignment
-            Get
-                Return Allineamento
-            End Get
-            Set(value As TextAlignment)
-                Allineamento = value
-                Allinea()
-            End Set
-        End Property
+        ''' <summary>The designers set Far only: the text is on the right.</summary>
+        Public Property TextAlignment As TextAlignment = TextAlignment.Far
 
         ' The button covers the right edge of the box, so with a button the text stays on the left.
         Private Sub Allinea()
-            If Bottone IsNot Nothing OrElse Allineamento = TextAlignment.Near Then
-                TextAlign = HorizontalAlignment.Left
-            Else
-                TextAlign = If(Allineamento = TextAlignment.Center, HorizontalAlignment.Center, HorizontalAlignment.Right)
-            End If
+            TextAlign = If(Bottone IsNot Nothing, HorizontalAlignment.Left, HorizontalAlignment.Right)
         End Sub
 
         ''' <summary>The number shown; a whole number when ValueType is Int32/Integer.</summary>
@@ -127,7 +114,7 @@ Namespace Janus.Windows.GridEX.EditControls
             MostraValore()
         End Sub
 
-        ''' <summary>Combo or Ellipsis puts a button at the right edge, which raises ButtonClick.</summary>
+        ''' <summary>Combo puts a button at the right edge, which raises ButtonClick.</summary>
         Public Property ButtonStyle As EditButtonStyle
             Get
                 Return StileBottone
@@ -139,7 +126,7 @@ Namespace Janus.Windows.GridEX.EditControls
                     Bottone = Nothing
                 ElseIf Bottone Is Nothing Then
                     Bottone = New BottoneDellaCasella With {.Dock = DockStyle.Right, .Width = 18, .Cursor = Cursors.Default, .TabStop = False,
-                        .FlatStyle = FlatStyle.Flat, .Text = If(value = EditButtonStyle.Combo, "▼", "..."), .Font = New Font(Font.FontFamily, 6)}
+                        .FlatStyle = FlatStyle.Flat, .Text = "▼", .Font = New Font(Font.FontFamily, 6)}
                     Bottone.FlatAppearance.BorderSize = 0
                     AddHandler Bottone.Click, Sub(s, ev) RaiseEvent ButtonClick(Me, EventArgs.Empty)
                     Controls.Add(Bottone)

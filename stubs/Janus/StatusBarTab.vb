@@ -187,9 +187,7 @@ End Namespace
 Namespace Janus.Windows.UI.Tab
 
     Public Enum TabVisualStyle
-        Standard
         Office2003
-        Office2007
     End Enum
 
     <DesignerCategory("Code")>

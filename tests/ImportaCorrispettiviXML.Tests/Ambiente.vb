@@ -1,5 +1,6 @@
 ' Test helper shared by the tests: a new database made from the shipped schema, opened as the
-' program opens it, and a way to run code whose message boxes are closed and recorded.
+' program opens it, SQL with its values as parameters, and a way to run code whose message boxes
+' are closed and recorded.
 Imports System.IO
 Imports System.Reflection
 
@@ -37,6 +38,16 @@ Friend Module Ambiente
             Cartella = Cartella.Parent
         Loop
         Return Path.Combine(Cartella.FullName, "002_ImportaCorrispettiviXML", "src", "DatiIMPCORXML.sql")
+    End Function
+
+    ''' <summary>
+    ''' A command on the program's connection: the ? placeholders of Sql take Valori in order.
+    ''' </summary>
+    Function ComandoSql(Sql As String, ParamArray Valori() As Object) As ADODB.Command
+        ComandoSql = New ADODB.Command With {.ActiveConnection = Base, .CommandText = Sql}
+        For Each Valore As Object In Valori
+            ComandoSql.Parameters.Append(ComandoSql.CreateParameter(, , , , Valore))
+        Next
     End Function
 
     ''' <summary>

@@ -1,3 +1,5 @@
+' The database rules under the jobs: SalvaAZIENDE, the start's conversions, and a re-import that
+' replaces the rows of its own day and file only.
 Imports Xunit
 
 Public Class DatiTests
@@ -63,41 +65,4 @@ Public Class DatiTests
         Assert.Equal({"6|2024-03-15|10|1|11|0", "5|2024-03-15|200|44|194|50"},
                      Leggi("SELECT * FROM CORRISPETTIVO ORDER BY ID", "IDFile", "Giorno", "Imponibile", "Imposta", "ImportoCassa1", "ImportoCassa2"))
     End Sub
-
-    <Fact>
-    Public Sub LEditorDeiCorrispettiviELaTabellaDeiCodiciIVAElencanoLeRighe()
-        Dim Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        ' The start sets this culture; the editor builds its period dates with it.
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
-        Try
-            NuovoDatabase()
-            CancellaGiorno = True
-            CaricaCorrispettivoGiornalieroDaFileXML("04444444444", "RT1", "1", Today, 100, 22, 22, "", "", 122, 0)
-            CaricaCorrispettivoGiornalieroDaFileXML("04444444444", "RT1", "1", Today, 50, 0, 0, "N4", "", 50, 0)
-            Dim Rs As New ADODB.Recordset
-            Rs.Open("SELECT * FROM CODICIIVABPOINT", Base, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
-            Rs.AddNew()
-            Rs.Fields("Codice").Value = "22"
-            Rs.Fields("P").Value = 22
-            Rs.Update()
-            Rs.Close()
-            PartitaIVA = "04444444444"
-            IdDispositivo = "RT1"
-            Dim Modello As New frmModello
-            Dim Tabella As New frmTabelleCodiciIVA
-
-            Assert.Empty(SenzaMessaggi(Sub()
-                                           Modello.Show()
-                                           Tabella.Show()
-                                       End Sub))
-
-            Assert.Equal(2, Modello.rptcListaCorrispettivi.RowCount)
-            Assert.Equal(1, Tabella.rptcListaTabella.RowCount)
-            Modello.Close()
-            Tabella.Close()
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Cultura
-        End Try
-    End Sub
-
 End Class

@@ -1,4 +1,4 @@
-' Export to the accounting files (issue 7): ExportOsraNew and CreaFile as the export windows call them, on rows
+' Export to the accounting files: ExportOsraNew and CreaFile as the export windows call them, on rows
 ' these tests store.
 Imports System.IO
 Imports Xunit

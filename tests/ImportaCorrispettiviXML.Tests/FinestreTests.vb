@@ -1,3 +1,4 @@
+' The windows' resources (images, image lists, grid layouts) and the About window opened from the editor.
 Imports Xunit
 
 Public Class FinestreTests

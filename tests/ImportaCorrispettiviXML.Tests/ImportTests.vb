@@ -1,4 +1,4 @@
-' Import of takings files (issue 6): ImportaFileXml, EstraiFileZIP and ImportazioneFatture as the program calls them,
+' Import of takings files: ImportaFileXml, EstraiFileZIP and ImportazioneFatture as the program calls them,
 ' on files these tests write.
 Imports System.IO
 Imports Xunit
@@ -46,7 +46,7 @@ Public Class ImportTests
     Private Shared Function Righe(ByVal PIVA As String) As List(Of String)
         Dim Elenco As New List(Of String)
         Dim Rs As New ADODB.Recordset
-        Rs.Open("SELECT * FROM CORRISPETTIVO WHERE PartitaIVA='" & PIVA & "' ORDER BY Giorno, Aliquota DESC", Base, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
+        Rs.Open(ComandoSql("SELECT * FROM CORRISPETTIVO WHERE PartitaIVA=? ORDER BY Giorno, Aliquota DESC", PIVA), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
         Do Until Rs.EOF
             Elenco.Add(String.Join("|", CDec(Rs.Fields("Aliquota").Value).ToString("0.00", Globalization.CultureInfo.InvariantCulture), Rs.Fields("Natura").Value,
                 CDec(Rs.Fields("Imponibile").Value).ToString("0.00", Globalization.CultureInfo.InvariantCulture), CDec(Rs.Fields("Imposta").Value).ToString("0.00", Globalization.CultureInfo.InvariantCulture),
@@ -76,7 +76,7 @@ Public Class ImportTests
                       "10.00||50.00|5.00|-2.00|57.00|110|1234|580100",
                       "0.00|N4|30.00|0.00|-27.00|57.00|E04|1234|580100"}, Righe("01234567890"))
         Dim Rs As New ADODB.Recordset
-        Rs.Open("SELECT * FROM AZIENDE WHERE PartitaIVA='01234567890' AND IdDispositivo='99MEX000123'", Base, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
+        Rs.Open(ComandoSql("SELECT * FROM AZIENDE WHERE PartitaIVA=? AND IdDispositivo=?", "01234567890", "99MEX000123"), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
         Assert.Equal("*** NUOVA AZIENDA IMPORTATA ***", Rs.Fields("Denominazione").Value)
         Assert.Equal("220100", Rs.Fields("ContoIVA").Value)
         Assert.Equal("180200", Rs.Fields("ContoCassa2").Value)

@@ -1,3 +1,5 @@
+' The licence window as the start opens it, from no stored key: exit, the 15-day trial, online and
+' phone activation refused.
 Imports RegistrazioneImportaCorrispettiviXML
 Imports Xunit
 
@@ -49,7 +51,7 @@ Public Class LicenzaTests
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
         SenzaChiave(Sub()
                         NuovoDatabase()
-                        Base.Execute("INSERT INTO _AttivazioneDB (AttivazioneDB) VALUES (#02/01/2026#)")
+                        ComandoSql("INSERT INTO _AttivazioneDB (AttivazioneDB) VALUES (?)", #2/1/2026#).Execute()
                         SaveSetting("IMPCORXML", "Costanti", "Connessione", CartellaDtb)
                         Dim Registrazione As New clsRegistrazioneImportaCorrispettiviXML
                         Registrazione.ControlloAttivazione()

@@ -1,4 +1,4 @@
-' The company list (jobs 3, 4, 5 and 11 of the plan): frmInputAzienda and the windows it opens, shown as the program shows
+' The company list (filter, company data, delete, mass export): frmInputAzienda and the windows it opens, shown as the program shows
 ' them (default instances) and driven through their buttons; the grid and the database are read back.
 Imports System.IO
 Imports Xunit
@@ -56,7 +56,7 @@ Public Class ListaAziendeTests
         SalvaAZIENDE("", PIVA, Dispositivo, Nome, "Negozio", "", 1, False, False, False, False, "220100", "580100", "180100", "", "", "", "", "", "", "", "", Modello, Semplificata, Trimestrale)
     End Sub
 
-    Private Shared Function Valore(ByVal SQL As String) As Object
+    Private Shared Function Valore(ByVal SQL As Object) As Object
         Dim Rs As New ADODB.Recordset
         Rs.Open(SQL, Base, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
         Valore = If(Rs.EOF, Nothing, Rs.Fields(0).Value)
@@ -76,14 +76,14 @@ Public Class ListaAziendeTests
 
     <Fact>
     Public Sub ListaFiltroLiquidazionePulsantiEControlloAggiornamento()
-        Base.Execute("INSERT INTO _COSTANTI (Codice, descrizione) VALUES ('AGGIORNAMENTO', '" & CStr(Today.AddDays(-1)) & "')")
+        ComandoSql("INSERT INTO _COSTANTI (Codice, descrizione) VALUES (?, ?)", "AGGIORNAMENTO", CStr(Today.AddDays(-1))).Execute()
         Finestre.frmInputAzienda.Show()
         Application.DoEvents()
 
         ' An empty archive: no row, the buttons that act on a row are off; the day's check is recorded.
         Assert.Empty(Lista(Finestre.frmInputAzienda.rptcLista))
         Assert.False(Finestre.frmInputAzienda.cmdGestioneModello.Enabled Or Finestre.frmInputAzienda.cmdEliminaAzienda.Enabled Or Finestre.frmInputAzienda.cmdEsportaMassivo.Enabled)
-        Assert.Equal(Today, CDate(Valore("SELECT descrizione FROM _COSTANTI WHERE Codice='AGGIORNAMENTO'")))
+        Assert.Equal(Today, CDate(Valore(ComandoSql("SELECT descrizione FROM _COSTANTI WHERE Codice=?", "AGGIORNAMENTO"))))
 
         Azienda("01111111111", "RT1", "Trimestrale", True, True)
         Azienda("02222222222", "RT1", "Mensile", True, False)

@@ -1,4 +1,4 @@
-' The takings editor (issue 7), the VAT code table (8) and the bulk change (9) through their windows, as the
+' The takings editor, the VAT code table and the bulk change through their windows, as the
 ' company window opens the editor: PartitaIVA/IdDispositivo set, the form shown, its commands clicked.
 Imports System.IO
 Imports System.Reflection
@@ -73,7 +73,7 @@ Public Class ModelloTests
     Private Shared Function Righe() As List(Of String)
         Dim Elenco As New List(Of String)
         Dim Rs As New ADODB.Recordset
-        Rs.Open("SELECT * FROM CORRISPETTIVO WHERE PartitaIVA='" & PIVA & "' ORDER BY Giorno", Base, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
+        Rs.Open(ComandoSql("SELECT * FROM CORRISPETTIVO WHERE PartitaIVA=? ORDER BY Giorno", PIVA), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
         Do Until Rs.EOF
             Elenco.Add(String.Join("|", Format(Rs.Fields("Giorno").Value, "yyyy-MM-dd"), CDec(Rs.Fields("Imponibile").Value).ToString("0.00", Globalization.CultureInfo.InvariantCulture),
                 CDec(Rs.Fields("Imposta").Value).ToString("0.00", Globalization.CultureInfo.InvariantCulture), Rs.Fields("CodiceIVA").Value,
