@@ -49,7 +49,7 @@ Namespace Janus.Windows.GridEX.EditControls
             End Set
         End Property
 
-        ''' <summary>The designers set Far only: the text is on the right.</summary>
+        ''' <summary>Kept as the designers set it (Far only); Allinea places the text.</summary>
         Public Property TextAlignment As TextAlignment = TextAlignment.Far
 
         ' The button covers the right edge of the box, so with a button the text stays on the left.
