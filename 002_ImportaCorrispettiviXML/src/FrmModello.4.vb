@@ -291,6 +291,7 @@ ErroreGestito:
 
         Catch ex As Exception
             GestioneERRORE(0, ex.Message, "ControlloFormaleRigo", False)
+            ControlloFormaleRigo = False
             'Errore Gestito
         End Try
 

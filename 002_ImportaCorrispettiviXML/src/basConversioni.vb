@@ -56,6 +56,7 @@ errConv:
 
     Private Sub Conversioni11()
         On Error GoTo errConv
+        Fase = "Conversioni11"
         If Not VerifiEsistenzaCampo("AZIENDE", "Semplificata") Then
             Base.Execute("ALTER TABLE AZIENDE ADD COLUMN Semplificata BIT NULL;", , )
             ' Open with an empty string reuses the connection string already set on Base.
@@ -122,6 +123,7 @@ errConv:
             ' Any failure to open, for whatever reason, is reported as a missing table; the name
             ' is not bracketed.
             rs.Open("Select TOP 1 * FROM " & NOME & "", Base, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+            rs.Close()
         Catch ex As Exception
             VerificaEsistenzaTabella = False
         End Try

@@ -26,9 +26,15 @@ Module basCreaCSVDaRecordset
                 End If
             End If
             Dim file As System.IO.StreamWriter
+            ' The text is built before the file is opened; a failure closes the wait form.
+            Try
+                s = RecordsetToCSV(rsData, True, "")
+            Catch
+                frm.Close()
+                Throw
+            End Try
             ' Encoding.UTF8 writes a byte order mark at the start of the file.
             file = My.Computer.FileSystem.OpenTextFileWriter(NomeFile, False, System.Text.Encoding.UTF8)
-            s = RecordsetToCSV(rsData, True, "")
             file.WriteLine(s)
             file.Close()
         End If

@@ -5,8 +5,8 @@ Module basExportBPoint
     ''' </summary>
     Public ScrittoFileDIlog As Boolean = False
     ''' <summary>
-    ''' Cleared by a configuration failure or an aborting error; CreaFile zips only while it is
-    ''' True.
+    ''' Cleared by a configuration failure, an aborting error or a zip that is not written; CreaFile
+    ''' zips only while it is True.
     ''' </summary>
     Public ProcediConEsportazione As Boolean = True
 
@@ -889,6 +889,7 @@ MioErrore:
         success = zip.UnlockComponent("YOUR_CHILKAT_UNLOCK_CODE")
         If success = False Then
             MsgBox(zip.LastErrorText, vbInformation, "Controllo:")
+            ProcediConEsportazione = False
             Exit Sub
         End If
 
@@ -899,6 +900,7 @@ MioErrore:
         success = zip.AppendFiles(CartellaTemp, True)
         If success = False Then
             MsgBox(zip.LastErrorText, vbCritical, "Controllo:")
+            ProcediConEsportazione = False
             Exit Sub
         End If
 
@@ -909,6 +911,7 @@ MioErrore:
 
         If success = False Then
             MsgBox(zip.LastErrorText, vbCritical, "Controllo:")
+            ProcediConEsportazione = False
             Exit Sub
         End If
 
@@ -918,8 +921,8 @@ MioErrore:
 
         Dim CartellaTemp As String = System.Environment.GetEnvironmentVariable("TEMP") & "\BridaVex"
 
-        ' The zip is built only when the export passed. The outcome message is shown either way
-        ' and depends only on ScrittoFileDIlog.
+        ' The zip is built only when the export passed. A zip that is not written shows no outcome
+        ' message; otherwise it depends only on ScrittoFileDIlog.
         If ProcediConEsportazione = True Then
 
             ' Joins the zip name with a backslash, e.g. "C:\Out" gives "C:\Out\S2S.zip".
@@ -928,6 +931,7 @@ MioErrore:
             End If
 
             CreaFileZip(Destinazione & "S2S.zip")
+            If ProcediConEsportazione = False Then Exit Sub
 
         End If
 
@@ -1037,7 +1041,7 @@ MioErrore:
                 End If
 
                 If Len(Stringa) > Lung Then
-                    Stringa = Mid(Stringa, Len(Stringa) - Lung, Lung)
+                    Stringa = Mid(Stringa, Len(Stringa) - Lung + 1, Lung)
                 End If
 
                 Dim Formato As String = ""

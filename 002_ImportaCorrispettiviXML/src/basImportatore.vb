@@ -147,20 +147,20 @@ Module basImportatore
                         Directory.CreateDirectory(Cartella)
                         'IMPOSTO IL COMPONENT DELLO ZIP
                         zip.EnableEvents = True
-                        ' Any failure in unlocking, opening or unzipping leaves the whole Sub. The
-                        ' remaining files are skipped and no summary or failure log is produced.
+                        ' Any failure in unlocking, opening or unzipping is shown and the import
+                        ' goes on with the next file.
                         success = zip.UnlockComponent("CHILKAT-UNLOCK-CODE")
                         If success <> True Then
                             MsgBox(zip.LastErrorText, MsgBoxStyle.Information, "Controllo:")
                             frmA.Close()
-                            Exit Sub
+                            Continue For
                         End If
                         'Hai verificato dov'è lo zip?
                         risposta = zip.OpenZip(NomeFileDaImportare)
                         If risposta <> True Then
                             MsgBox(zip.LastErrorText, MsgBoxStyle.Critical, "Controllo:")
                             frmA.Close()
-                            Exit Sub
+                            Continue For
                         End If
                         Dim numFilesUnzipped As Integer
                         numFilesUnzipped = zip.Unzip(Cartella)
@@ -168,7 +168,7 @@ Module basImportatore
                         If numFilesUnzipped = -1 Then
                             MsgBox(zip.LastErrorText, MsgBoxStyle.Information, "Controllo:")
                             frmA.Close()
-                            Exit Sub
+                            Continue For
                         End If
                         Filesdacancellare = System.IO.Directory.GetFiles(Cartella)
                         frmA.Pbar.Maximum = Filesdacancellare.Count + 2
@@ -180,10 +180,9 @@ Module basImportatore
                         End Try
 
                         ' GetFiles is not recursive, so only .xml files at the top level of the
-                        ' archive are imported. The comparison is case-sensitive here, so only a
-                        ' lowercase ".xml" extension counts.
+                        ' archive are imported. The extension is lowercased, so ".XML" counts too.
                         For a As Integer = 0 To Filesdacancellare.Count - 1
-                            If Path.GetExtension(Filesdacancellare(a)) = ".xml" Then
+                            If LCase(Path.GetExtension(Filesdacancellare(a))) = ".xml" Then
                                 EsitoImportaFileXml = ImportaFileXml(Filesdacancellare(a))
                                 If EsitoImportaFileXml Then
                                     ContaFatture += 1
@@ -345,9 +344,9 @@ Module basImportatore
     End Function
 
     ''' <summary>
-    ''' Returns False when the file does not deserialize or has no PIVAEsercente; otherwise it
-    ''' returns True. It stores one row per Riepilogo, that is per tax rate or nature. The file is
-    ''' parsed once more per Trova function.
+    ''' Returns False when the file does not deserialize, has no PIVAEsercente or fails while it is
+    ''' read; otherwise it returns True. It stores one row per Riepilogo, that is per tax rate or
+    ''' nature. The file is parsed once more per Trova function.
     ''' </summary>
     Public Function ImportaFileXml(ByVal NomeFileXML As String) As Boolean
         Dim success As Boolean = False
@@ -355,9 +354,9 @@ Module basImportatore
         Dim IdDispositivo As String = ""
         Dim IDFile As String = ""
         If ValidaFileXml(NomeFileXML) = False Then Return success  'se il file xml non è valido esco
-        ' From here on, errors 5, 13 and 91 are cleared silently and execution resumes at the next
-        ' statement. Any other error is logged and then also resumed. A failing statement
-        ' therefore does not stop the file, and True can still be returned.
+        ' From here on, error 13 (a nature in place of the tax block) is cleared and execution
+        ' resumes at the next statement. Any other error stops the file with False; errors other
+        ' than 5 and 91 are logged first.
         On Error GoTo Errore_ImportaFileXml
 
         'Veifico la versione del FileXml
@@ -442,16 +441,17 @@ Module basImportatore
         Return True
 
 Errore_ImportaFileXml:
-        ' Execution resumes after the failing statement for every error number, never at a fixed
-        ' point.
         Select Case Err.Number
-            Case 5, 13, 91
+            Case 13
                 Err.Number = 0
                 Resume Next
+            Case 5, 91
+                Err.Number = 0
+                Return success
             Case Else
                 Call GestioneERRORE(Err.Number, Err.Description, "ImportaFileXml")
                 Err.Number = 0
-                Resume Next
+                Return success
         End Select
         Exit Function
     End Function
@@ -528,10 +528,10 @@ Errore_ImportaFileXml:
         Dim DCT As DatiCorrispettiviType
         Try
             Dim serialization As New System.Xml.Serialization.XmlSerializer(GetType(DatiCorrispettiviType))
-            Dim reader As New System.IO.StreamReader(NomeFileXML)
-            Dim DatiCorrispettivi As DatiCorrispettiviType
-            DatiCorrispettivi = DirectCast(serialization.Deserialize(reader), DatiCorrispettiviType)
-            reader.Close()
+            Using reader As New System.IO.StreamReader(NomeFileXML)
+                Dim DatiCorrispettivi As DatiCorrispettiviType
+                DatiCorrispettivi = DirectCast(serialization.Deserialize(reader), DatiCorrispettiviType)
+            End Using
         Catch ex As Exception
             ValidaFileXml = False
         End Try

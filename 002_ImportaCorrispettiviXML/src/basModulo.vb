@@ -256,7 +256,8 @@ Errore:
     Public Function FmtSQLPar(ByVal Par As String) As String
         Dim I As Integer
 
-        For I = 1 To Len(Par)
+        ' The bound is taken once: twice the length still reaches the last quote once all are doubled.
+        For I = 1 To Len(Par) * 2
             If Mid(Par, I, 1) = "'" Then
                 Par = Left(Par, I) & "'" & Mid(Par, I + 1)
                 I = I + 1
@@ -333,6 +334,7 @@ Errore:
                     ' row below uses them too. CentroCosto stays empty for a new pair.
                     Call SalvaAZIENDE("", PartitaIVAAzienda, IdDispositivoAzienda, "*** NUOVA AZIENDA IMPORTATA ***", "*** NUOVO DISPOSITIVO IMPORTATO ***", "", 1, False, False, False, True, ContoIva, ContoRicavo(1), ContoCassa(1), ContoRicavo(2), ContoCassa(2), ContoRicavo(3), ContoCassa(3), ContoRicavo(4), ContoCassa(4), ContoRicavo(5), ContoCassa(5), False, Semplificata1, Trimestrale1)
                 End If
+                Rsx.Close()
                 PartitaIVA = PartitaIVAAzienda
                 IdDispositivo = IdDispositivoAzienda
             Else
@@ -424,7 +426,7 @@ Errore:
             RsCorrisp.Fields("ImportoCassa5").Value = 0
             RsCorrisp.Fields("Modificato").Value = False
             Call RsCorrisp.Update()
-            RsCorrisp.Clone(LockTypeEnum.adLockUnspecified)
+            RsCorrisp.Close()
 
         End If
 

@@ -50,6 +50,7 @@ Public Class frmEsportaCorrispettivi
         Else
             MsgBox("Nessun dato da esportare.", MsgBoxStyle.Information, "Export")
         End If
+        rsSelezioneCorrispettivi.Close()
 
 Uscita:
         On Error GoTo 0

@@ -229,6 +229,7 @@ errCaricamento:
                 Else
                     MsgBox("Nessun dato da esportare.", MsgBoxStyle.Information, "Export")
                 End If
+                Tbl1.Close()
 
             End If
         Next

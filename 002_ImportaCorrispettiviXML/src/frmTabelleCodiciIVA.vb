@@ -253,12 +253,12 @@ L0:
         ' For a code that is not found, the typed code is kept and the other fields are reset, so
         ' a new code can be entered.
         If Not ObjGestTabella.EOF Then
-            If Not IsDBNull(ObjGestTabella.Fields("Descrizione").Value) Then txtDescrizione.Text = ObjGestTabella.Fields("Descrizione").Value
+            If Not IsDBNull(ObjGestTabella.Fields("Descrizione").Value) Then txtDescrizione.Text = ObjGestTabella.Fields("Descrizione").Value Else txtDescrizione.Text = ""
             txtP.Value = ObjGestTabella.Fields("P").Value
 
-            If Not IsDBNull(ObjGestTabella.Fields("Natura").Value) Then cmbNatura.SelectedValue = ObjGestTabella.Fields("Natura").Value
+            If Not IsDBNull(ObjGestTabella.Fields("Natura").Value) Then cmbNatura.SelectedValue = ObjGestTabella.Fields("Natura").Value Else cmbNatura.SelectedValue = ""
 
-            If Not IsDBNull(ObjGestTabella.Fields("Prevalente").Value) Then chkPrevalente.Checked = ObjGestTabella.Fields("Prevalente").Value
+            If Not IsDBNull(ObjGestTabella.Fields("Prevalente").Value) Then chkPrevalente.Checked = ObjGestTabella.Fields("Prevalente").Value Else chkPrevalente.Checked = False
 
         Else
             txtDescrizione.Text = ""

@@ -1,5 +1,5 @@
-' The database rules under the jobs: SalvaAZIENDE, the start's conversions, and a re-import that
-' replaces the rows of its own day and file only.
+' The database rules under the jobs: SalvaAZIENDE, the start's conversions, quotes doubled for SQL
+' text (FmtSQLPar), and a re-import that replaces the rows of its own day and file only.
 Imports Xunit
 
 Public Class DatiTests
@@ -48,6 +48,11 @@ Public Class DatiTests
         Assert.Equal({"0|122"}, Leggi("SELECT * FROM CORRISPETTIVO", "IDFile", "Totale"))
         Dim Versione As Version = Global.ImportaCorrispettiviXML.My.MyProject.Application.Info.Version
         Assert.Equal({Format(Versione.Major, "000") & "|" & Format(Versione.Minor, "000") & "|" & Format(Versione.Revision, "000")}, Leggi("SELECT * FROM _RELEASE", "Major", "Minor", "Revision"))
+    End Sub
+
+    <Fact>
+    Public Sub FmtSQLParRaddoppiaOgniApice()
+        Assert.Equal("L''''ape''", FmtSQLPar("L''ape'"))
     End Sub
 
     <Fact>

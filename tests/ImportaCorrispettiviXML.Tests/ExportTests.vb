@@ -63,11 +63,14 @@ Public Class ExportTests
     <Fact>
     Public Sub EsportazioneOrdinariaCassaRicaviEIva()
         AziendaConUnGiorno("05555555555", "220100")
+        ComandoSql("UPDATE CORRISPETTIVO SET CentroCosto=? WHERE PartitaIVA=?", "1234", "05555555555").Execute()
         Dim Cartella As String = Path.Combine(Path.GetTempPath(), "Ordinaria" & Guid.NewGuid.ToString("N"))
 
         Esporta("05555555555", False, Cartella)
 
         Assert.True(ProcediConEsportazione)
+        ' A cost centre longer than its three positions keeps its rightmost digits.
+        Assert.All(File.ReadAllLines(Cartella & "\movim"), Sub(R) Assert.Equal("234", R.Substring(126, 3)))
         ' Cash debit for the day's total, a revenue credit per rate (the returns negative), the tax credit.
         Assert.Equal({"180100 P0000000010000 D", "580100 P0000000010000 A", "580100 N0000000002000 A", "220100 P0000000002000 A"},
                      File.ReadAllLines(Cartella & "\movim").Select(AddressOf Movim))

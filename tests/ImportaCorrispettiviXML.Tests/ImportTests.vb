@@ -106,13 +106,18 @@ Public Class ImportTests
     End Sub
 
     <Fact>
-    Public Sub UnFileCheNonECorrispettiviNonVieneImportato()
+    Public Sub UnFileCheNonECorrispettiviOSenzaTotaliNonVieneImportato()
         NuovoDatabase()
         Dim NomeFile As String = Path.Combine(Cartella(), "fattura.xml")
         File.WriteAllText(NomeFile, "<?xml version=""1.0""?><FatturaElettronica><Trasmissione><Progressivo>1</Progressivo><PIVAEsercente>03333333333</PIVAEsercente></Trasmissione></FatturaElettronica>")
 
         Assert.False(ImportaFileXml(NomeFile))
         Assert.Empty(Righe("03333333333"))
+
+        ' A takings file without its day's totals is not imported either.
+        NomeFile = FileCorrispettivi(Path.Combine(Cartella(), "senzatotali.xml"), "03333333333", "RT1", "1", "2024-04-01")
+        File.WriteAllText(NomeFile, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(NomeFile), "<Totali>.*</Totali>", ""))
+        Assert.False(ImportaFileXml(NomeFile))
     End Sub
 
 End Class
