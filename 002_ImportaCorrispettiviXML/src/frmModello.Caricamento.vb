@@ -18,13 +18,13 @@ Partial Public Class frmModello
 
     Private Sub RiempiComboPeriodo()
 
-        Dim int As Integer
+        Dim Anno As Integer
 
         cmbPeriodoAnno.Items.Clear()
         ' Only this range of years can be preselected when the form loads.
-        For int = 2019 To 2030
-            cmbPeriodoAnno.Items.Add(int, int)
-        Next int
+        For Anno = 2019 To 2030
+            cmbPeriodoAnno.Items.Add(Anno, Anno)
+        Next Anno
 
         cmbPeriodoMese.Items.Clear()
         cmbPeriodoMese.Items.Add("Gennaio", 1)
@@ -82,9 +82,8 @@ Partial Public Class frmModello
 
         Dim Rs As New Recordset
 
-        ' Single quotes are doubled so that each value stays inside its SQL string literal. The 1,
-        ' 1 arguments open a keyset cursor with read-only locking.
-        Rs.Open("SELECT * FROM AZIENDE WHERE PartitaIVA='" & Replace(basModulo.PartitaIVA, "'", "''") & "' AND IdDispositivo='" & Replace(basModulo.IdDispositivo, "'", "''") & "'", basModulo.Base, 1, 1)
+        ' Single quotes are doubled so that each value stays inside its SQL string literal.
+        Rs.Open("SELECT * FROM AZIENDE WHERE PartitaIVA='" & Replace(basModulo.PartitaIVA, "'", "''") & "' AND IdDispositivo='" & Replace(basModulo.IdDispositivo, "'", "''") & "'", basModulo.Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockReadOnly)
         ' With no matching company row, every account stays empty and the flags keep their
         ' declared defaults.
         If Not Rs.EOF Then

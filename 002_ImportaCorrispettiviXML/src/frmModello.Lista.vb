@@ -55,7 +55,6 @@ Partial Public Class frmModello
         On Error GoTo errori
         'riempio la lista dei corrispettivi
         Dim rstRiempiLista As New ADODB.Recordset
-        Dim daRiempiLista As OleDb.OleDbDataAdapter
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -70,7 +69,6 @@ Partial Public Class frmModello
         ' dates are formatted MM/dd/yyyy here. Both ends of the period are inclusive. Single
         ' quotes are doubled so that an apostrophe stays inside the string literal.
         rstRiempiLista.Open("SELECT * FROM CORRISPETTIVO WHERE PartitaIVA='" & Replace(PartitaIVA, "'", "''") & "' AND IdDispositivo='" & Replace(IdDispositivo, "'", "''") & "' AND Giorno>=#" & Format(DataIPeriodo, "MM/dd/yyyy") & "# AND Giorno<=#" & Format(DataFPeriodo, "MM/dd/yyyy") & "# ORDER BY Giorno", Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockReadOnly)
-        daRiempiLista = New OleDb.OleDbDataAdapter
         rstRiempiLista.Fill(dtsCorrispettivi, "CORRISPETTIVO")
         rptcListaCorrispettivi.SetDataBinding(dtsCorrispettivi, "CORRISPETTIVO")
         rptcListaCorrispettivi.Refresh()

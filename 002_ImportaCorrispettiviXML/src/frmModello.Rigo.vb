@@ -41,8 +41,7 @@ Partial Public Class frmModello
         Rs = New Recordset
 
         Cmd = ComandoCorrispettivo("SELECT * FROM CORRISPETTIVO WHERE PartitaIVA=? AND IdDispositivo=?")
-        ' 1 and 3 are adOpenKeyset and adLockOptimistic, which AddNew and Update need here.
-        Rs.Open(Cmd, , 1, 3)
+        Rs.Open(Cmd, , CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
 
         Rs.AddNew()
         Rs.Fields("PartitaIVA").Value = PartitaIVA
@@ -158,11 +157,11 @@ ErroreGestito:
         ' The button treats the entered amount as VAT-inclusive and splits it. For example, 122 at
         ' 22% gives 122 / 1.22 = 100.00 net.
         importoA = CDec(txtImponibile.Value)
-        txtImponibile.Value = CDec(Math.Round(CDec(importoA) / ((CDec(txtAliquota.Value) + 100) / 100), 2))
+        txtImponibile.Value = Math.Round(importoA / ((CDec(txtAliquota.Value) + 100) / 100), 2)
 
         ' Tax is taken as the remainder, so net + tax always equals the gross that was entered.
         ' For example, 10 at 22% gives 8.20 net and 1.80 tax.
-        txtImposta.Value = Math.Round(CDec(importoA) - CDec(txtImponibile.Value), 2)
+        txtImposta.Value = Math.Round(importoA - CDec(txtImponibile.Value), 2)
 
         Exit Sub
 ErroreGestito:
@@ -301,14 +300,14 @@ ErroreGestito:
     ''' Zero rate requires zero tax. A nonzero rate with zero tax fails only when the computed tax
     ''' rounds above 0. A nonzero tax with a nonzero rate always passes, whatever its size.
     ''' </summary>
-    Private Function Controllo00434(Aliquita As Decimal, Imposta As Decimal, Imponibile As Decimal) As Boolean
+    Private Function Controllo00434(Aliquota As Decimal, Imposta As Decimal, Imponibile As Decimal) As Boolean
         Dim ImpostaDaCalcolare As Decimal
 
-        ImpostaDaCalcolare = (Imponibile * Aliquita) / 100
+        ImpostaDaCalcolare = (Imponibile * Aliquota) / 100
 
         Controllo00434 = True
 
-        If Aliquita = 0 Then
+        If Aliquota = 0 Then
             If Imposta <> 0 Then Controllo00434 = False
         Else
             If Imposta = 0 Then
