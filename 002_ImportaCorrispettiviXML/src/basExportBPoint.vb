@@ -188,8 +188,6 @@ Module basExportBPoint
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
 
-            Dim CartellaTemp As String = System.Environment.GetEnvironmentVariable("TEMP") & "\BridaVex"
-
             Dim RecordMovim(28) As String
             Dim RecordIvaMov(25) As String
 
@@ -306,7 +304,7 @@ Module basExportBPoint
                     RecordMovim(3) = FormattaStringaCPosizionali(Denominazione, 50, "AN")
                     ' Two-digit year, e.g. 2024 gives "24"; field 5 repeats it as "2424".
                     RecordMovim(4) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2), 2, "NU")
-                    RecordMovim(5) = FormattaStringaCPosizionali(CStr(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2)), 4, "NU")
+                    RecordMovim(5) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2), 4, "NU")
                     RecordMovim(6) = "S"
                     RecordMovim(7) = "N"
                     RecordMovim(8) = FormattaStringaCPosizionali(ContaDocumentiRegistro, 7, "NU")
@@ -358,7 +356,7 @@ Module basExportBPoint
                     RecordMovim(2) = FormattaStringaCPosizionali(PartitaIVADaEsportare, 11, "AN")
                     RecordMovim(3) = FormattaStringaCPosizionali(Denominazione, 50, "AN")
                     RecordMovim(4) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2), 2, "NU")
-                    RecordMovim(5) = FormattaStringaCPosizionali(CStr(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2)), 4, "NU")
+                    RecordMovim(5) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2), 4, "NU")
                     RecordMovim(6) = "S"
                     RecordMovim(7) = "N"
                     RecordMovim(8) = FormattaStringaCPosizionali(ContaDocumentiRegistro, 7, "NU")
@@ -456,7 +454,7 @@ Module basExportBPoint
                                 RecordMovim(2) = FormattaStringaCPosizionali(PartitaIVADaEsportare, 11, "AN")
                                 RecordMovim(3) = FormattaStringaCPosizionali(Denominazione, 50, "AN")
                                 RecordMovim(4) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2), 2, "NU")
-                                RecordMovim(5) = FormattaStringaCPosizionali(CStr(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2)), 4, "NU")
+                                RecordMovim(5) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2), 4, "NU")
                                 RecordMovim(6) = "S"
                                 RecordMovim(7) = "N"
                                 RecordMovim(8) = FormattaStringaCPosizionali(ContaDocumentiRegistro, 7, "NU")
@@ -518,7 +516,7 @@ Module basExportBPoint
                         RecordMovim(2) = FormattaStringaCPosizionali(PartitaIVADaEsportare, 11, "AN")
                         RecordMovim(3) = FormattaStringaCPosizionali(Denominazione, 50, "AN")
                         RecordMovim(4) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2), 2, "NU")
-                        RecordMovim(5) = FormattaStringaCPosizionali(CStr(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2)), 4, "NU")
+                        RecordMovim(5) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2), 4, "NU")
                         RecordMovim(6) = "S"
                         RecordMovim(7) = "N"
                         RecordMovim(8) = FormattaStringaCPosizionali(ContaDocumentiRegistro, 7, "NU")
@@ -747,7 +745,7 @@ Module basExportBPoint
                                     RecordMovim(2) = FormattaStringaCPosizionali(PartitaIVADaEsportare, 11, "AN")
                                     RecordMovim(3) = FormattaStringaCPosizionali(Denominazione, 50, "AN")
                                     RecordMovim(4) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2), 2, "NU")
-                                    RecordMovim(5) = FormattaStringaCPosizionali(CStr(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2)), 4, "NU")
+                                    RecordMovim(5) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2), 4, "NU")
                                     RecordMovim(6) = "P"
                                     RecordMovim(7) = "N"
                                     RecordMovim(8) = FormattaStringaCPosizionali(ContaDocumentiRegistro, 7, "NU")
@@ -789,7 +787,7 @@ Module basExportBPoint
                                     RecordMovim(2) = FormattaStringaCPosizionali(PartitaIVADaEsportare, 11, "AN")
                                     RecordMovim(3) = FormattaStringaCPosizionali(Denominazione, 50, "AN")
                                     RecordMovim(4) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2), 2, "NU")
-                                    RecordMovim(5) = FormattaStringaCPosizionali(CStr(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2)), 4, "NU")
+                                    RecordMovim(5) = FormattaStringaCPosizionali(Mid(Year(DataIniDoc), 3, 2) & Mid(Year(DataIniDoc), 3, 2), 4, "NU")
                                     RecordMovim(6) = "P"
                                     RecordMovim(7) = "N"
                                     RecordMovim(8) = FormattaStringaCPosizionali(ContaDocumentiRegistro, 7, "NU")
@@ -919,7 +917,6 @@ MioErrore:
 
     Public Sub CreaFile(ByVal Destinazione As String)
 
-        Dim CartellaTemp As String = System.Environment.GetEnvironmentVariable("TEMP") & "\BridaVex"
 
         ' The zip is built only when the export passed. A zip that is not written shows no outcome
         ' message; otherwise it depends only on ScrittoFileDIlog.
