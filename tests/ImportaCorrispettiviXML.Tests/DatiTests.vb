@@ -1,4 +1,4 @@
-' The database rules under the jobs: SalvaAZIENDE, the start's conversions, quotes doubled for SQL
+' The database rules the program rests on: SalvaAZIENDE, the start's conversions, quotes doubled for SQL
 ' text (FmtSQLPar), and a re-import that replaces the rows of its own day and file only.
 Imports Xunit
 
