@@ -57,20 +57,20 @@ errConv:
     Private Sub Conversioni11()
         On Error GoTo errConv
         Fase = "Conversioni11"
-        If Not VerifiEsistenzaCampo("AZIENDE", "Semplificata") Then
+        If Not VerificaEsistenzaCampo("AZIENDE", "Semplificata") Then
             Base.Execute("ALTER TABLE AZIENDE ADD COLUMN Semplificata BIT NULL;", , )
             ' Open with an empty string reuses the connection string already set on Base.
             Base.Close()
             Base.Open("",,,)
             Base.Execute("UPDATE AZIENDE SET Semplificata=0 WHERE Semplificata IS NULL", , )
         End If
-        If Not VerifiEsistenzaCampo("CORRISPETTIVO", "IDFile") Then
+        If Not VerificaEsistenzaCampo("CORRISPETTIVO", "IDFile") Then
             Base.Execute("ALTER TABLE CORRISPETTIVO ADD COLUMN IDFile TEXT(15) NULL;", , )
             Base.Close()
             Base.Open("",,,)
             Base.Execute("UPDATE CORRISPETTIVO SET IDFile='0' WHERE IDFile IS NULL", , )
         End If
-        If Not VerifiEsistenzaCampo("CORRISPETTIVO", "Totale") Then
+        If Not VerificaEsistenzaCampo("CORRISPETTIVO", "Totale") Then
             Base.Execute("ALTER TABLE CORRISPETTIVO ADD COLUMN Totale DOUBLE NULL;", , )
             Base.Close()
             Base.Open("",,,)
@@ -79,7 +79,7 @@ errConv:
             Base.Execute("UPDATE CORRISPETTIVO SET Totale=Imponibile + Imposta", , )
         End If
 
-        If Not VerifiEsistenzaCampo("AZIENDE", "Trimestrale") Then
+        If Not VerificaEsistenzaCampo("AZIENDE", "Trimestrale") Then
             Base.Execute("ALTER TABLE AZIENDE ADD COLUMN Trimestrale BIT NULL;", , )
             Base.Close()
             Base.Open("",,,)
@@ -130,7 +130,7 @@ errConv:
         rs = Nothing
     End Function
 
-    Public Function VerifiEsistenzaCampo(ByVal Tabella As String, ByVal ParamArray Campo() As Object) As Boolean
+    Public Function VerificaEsistenzaCampo(ByVal Tabella As String, ByVal ParamArray Campo() As Object) As Boolean
         On Error Resume Next
         Dim SQL As String
         Dim I As Integer

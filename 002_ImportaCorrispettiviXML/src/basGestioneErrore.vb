@@ -9,13 +9,13 @@ Module basGestioneErrore
     ''' </summary>
     Public Function GestioneERRORE(ByVal Numero As Integer, ByVal Descrizione As String, ByVal Dadove As String, Optional ByVal SenzaMessaggio As Boolean = False) As String
         GestioneERRORE = "N"
-        Dim NFileLog As StreamWriter, FLog As String
+        Dim ScrittoreLog As StreamWriter, FLog As String
 
-        NFileLog = File.AppendText(CartellaLocale & "\IMPCORXML.txt")
+        ScrittoreLog = File.AppendText(CartellaLocale & "\IMPCORXML.txt")
         FLog = "Errore nr." & Numero & ", " & Descrizione & " " & Dadove & "  try:" & SenzaMessaggio & " " & Today() & " " & TimeOfDay
-        NFileLog.WriteLine(FLog)
-        NFileLog.Flush()
-        NFileLog.Close()
+        ScrittoreLog.WriteLine(FLog)
+        ScrittoreLog.Flush()
+        ScrittoreLog.Close()
         Try
             ' This error number skips the remote handler. It shows only a local message and
             ' returns "N".

@@ -27,7 +27,7 @@ Module basImportatore
     ''' importing anything. Files with other extensions are ignored. Files that fail are collected
     ''' in DT and written to the log only after the summary message.
     ''' </summary>
-    Public Sub ImportazioneFatture(ByVal FormPade As Object, ByVal CartellaDaImportare As String)
+    Public Sub ImportazioneFatture(ByVal FormPadre As Object, ByVal CartellaDaImportare As String)
         Try
             ContaFatture = 0
             'CARICO L'ULTIMO PERCORSO DI IMPORTAZIONE UTILIZZATO X PROPONELO ALL'UTNETE
@@ -82,7 +82,7 @@ Module basImportatore
             Dim EsitoImportaFileXml As Boolean
             Dim frmI As New frmImportBS
             frmI.Pbar.Maximum = NumeroFilesDaImportare
-            frmI.Show(FormPade)
+            frmI.Show(FormPadre)
             ' Setting TopMost and then clearing it brings the form to the front without keeping it
             ' above other windows.
             frmI.TopMost = True
@@ -111,7 +111,7 @@ Module basImportatore
                         End Try
                         frmA = New frmImportZip
                         frmA.Pbar.Maximum = 100
-                        frmA.Show(FormPade)
+                        frmA.Show(FormPadre)
                         frmA.TopMost = True
                         frmA.TopMost = False
                         ' Every archive is extracted into the same fixed folder. Emptying it first
@@ -126,9 +126,7 @@ Module basImportatore
                         If Directory.Exists(Cartella) Then
                             Filesdacancellare = System.IO.Directory.GetFiles(Cartella)
                             frmA.Pbar.Maximum = Filesdacancellare.Count + 2
-                            Dim lg As Integer = 0
-                            lg = Filesdacancellare.Count - 1
-                            For a As Integer = 0 To lg
+                            For a As Integer = 0 To Filesdacancellare.Count - 1
                                 If Path.GetExtension(Filesdacancellare(a)) = ".xml" Then
                                     File.Delete(Filesdacancellare(a))
                                 End If
@@ -264,7 +262,7 @@ Module basImportatore
     ''' Extracts one archive into its own folder under TEMP. It returns that folder with a trailing
     ''' backslash, or "" on any failure. The folder is not deleted here.
     ''' </summary>
-    Public Function EstraiFileZIP(ByVal FormPade As Object, ByVal NomeFileZip As String) As String
+    Public Function EstraiFileZIP(ByVal FormPadre As Object, ByVal NomeFileZip As String) As String
         EstraiFileZIP = ""
         ' Prendo il nome della Directory TEMP di Windows
         Dim TempProgramma As String = Environment.GetEnvironmentVariable("TEMP")
@@ -278,7 +276,7 @@ Module basImportatore
         Try
             frmA = New frmImportZip
             frmA.Pbar.Maximum = 100
-            frmA.Show(FormPade)
+            frmA.Show(FormPadre)
             frmA.TopMost = True
             frmA.TopMost = False
             If Directory.Exists(Cartella) Then

@@ -47,7 +47,7 @@ Module basModulo
             SaveSetting("MondoAbacoLiveUpdate", "InfoProgramma", "NomeProgramma", "IMPCORXML")
             ' Release is Major followed by Minor and Revision padded to three digits. Example:
             ' version 2.5 with revision 17 gives "2005017".
-            Dim Release As String = CStr(My.Application.Info.Version.Major) & Format(My.Application.Info.Version.Minor, "000") & Format(My.Application.Info.Version.Revision, "000")
+            Dim Release As String = My.Application.Info.Version.Major & Format(My.Application.Info.Version.Minor, "000") & Format(My.Application.Info.Version.Revision, "000")
             SaveSetting("MondoAbacoLiveUpdate", "InfoProgramma", "RelProgramma", Release)
         End If
     End Sub
@@ -88,7 +88,7 @@ Module basModulo
             'verifica automatica aggiornamento una volta al giorno--------------------------
             If Priorita = "0" Then Automatico = False
             If Automatico = True Then
-                Call TabellaCostanti.Open("SELECT * FROM _COSTANTI WHERE CODICE='AGGIORNAMENTO'", Base, 2, 3)
+                Call TabellaCostanti.Open("SELECT * FROM _COSTANTI WHERE CODICE='AGGIORNAMENTO'", Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
                 If TabellaCostanti.EOF Then
                     Call TabellaCostanti.AddNew()
                     TabellaCostanti.Fields("Codice").Value = "AGGIORNAMENTO"
@@ -114,14 +114,14 @@ Module basModulo
                 Percorso = GetSetting("MondoAbacoLiveUpdate", "Costanti", "PathLiveUpdate", System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\WelvaNor\MondoAbacoLiveUpdate\")
                 SaveSetting("MondoAbacoLiveUpdate", "Costanti", "PathLiveUpdate", Percorso)
                 SaveSetting("MondoAbacoLiveUpdate", "InfoProgramma", "NomeProgramma", "IMPCORXML")
-                Dim Release As String = CStr(My.Application.Info.Version.Major) & Format(My.Application.Info.Version.Minor, "000") & Format(My.Application.Info.Version.Revision, "000")
+                Dim Release As String = My.Application.Info.Version.Major & Format(My.Application.Info.Version.Minor, "000") & Format(My.Application.Info.Version.Revision, "000")
                 SaveSetting("MondoAbacoLiveUpdate", "InfoProgramma", "RelProgramma", Release)
 
                 If IO.File.Exists(Percorso & "MondoAbacoLiveUpdate.exe") Then ApriLink(Percorso & "MondoAbacoLiveUpdate.exe")
 
                 ' The stored date is refreshed after the launch. When the row does not exist
                 ' (manual call on a new database), nothing is written.
-                Call TabellaCostanti.Open("SELECT * FROM _COSTANTI WHERE CODICE='AGGIORNAMENTO'", Base, 2, 3)
+                Call TabellaCostanti.Open("SELECT * FROM _COSTANTI WHERE CODICE='AGGIORNAMENTO'", Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
                 If Not TabellaCostanti.EOF Then
                     TabellaCostanti.Fields("Codice").Value = "AGGIORNAMENTO"
                     TabellaCostanti.Fields("descrizione").Value = CStr(CDate(FormatDateTime(Now, DateFormat.ShortDate)))
@@ -169,7 +169,7 @@ Module basModulo
         ' first row found with AziendaTipo<>0 before this row is saved.
         If AziendaTipo = True Then
             Tabella1 = New ADODB.Recordset
-            Call Tabella1.Open("SELECT * FROM AZIENDE WHERE AziendaTipo<>0", Base, 2, 3)
+            Call Tabella1.Open("SELECT * FROM AZIENDE WHERE AziendaTipo<>0", Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             If Not Tabella1.EOF Then
                 Tabella1.Fields("AziendaTipo").Value = False
                 Tabella1.Update()
@@ -180,7 +180,7 @@ Module basModulo
         ' The row is keyed by PartitaIVA plus IdDispositivo: it is updated when it exists and
         ' added when it does not. Every field is overwritten, including ones passed as empty
         ' strings.
-        Call Tabella.Open("SELECT * FROM AZIENDE WHERE PartitaIVA= '" & Replace(PartitaIVA, "'", "''") & "' AND IdDispositivo='" & Replace(IdDispositivo, "'", "''") & "'", Base, 2, 3)
+        Call Tabella.Open("SELECT * FROM AZIENDE WHERE PartitaIVA= '" & Replace(PartitaIVA, "'", "''") & "' AND IdDispositivo='" & Replace(IdDispositivo, "'", "''") & "'", Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         If Tabella.EOF Then
             Call Tabella.AddNew()
         End If
@@ -283,7 +283,7 @@ Errore:
             Next
 
             RsAziende = New ADODB.Recordset
-            Call RsAziende.Open("SELECT * FROM AZIENDE WHERE PartitaIVA='" & Replace(PartitaIVAAzienda, "'", "''") & "' AND IdDispositivo='" & Replace(IdDispositivoAzienda, "'", "''") & "'", Base, 1, 1)
+            Call RsAziende.Open("SELECT * FROM AZIENDE WHERE PartitaIVA='" & Replace(PartitaIVAAzienda, "'", "''") & "' AND IdDispositivo='" & Replace(IdDispositivoAzienda, "'", "''") & "'", Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockReadOnly)
             ' A company/device pair not yet in AZIENDE is created here. Its accounts and
             ' Semplificata/Trimestrale flags are copied from the row marked AziendaTipo, and
             ' BPOINT is set. With no such row, the accounts stay empty.
@@ -298,7 +298,7 @@ Errore:
                 Dim Trimestrale1 As Boolean
 
                 Rsx = New ADODB.Recordset
-                Call Rsx.Open("SELECT * FROM AZIENDE WHERE AziendaTipo<>0", Base, 1, 1)
+                Call Rsx.Open("SELECT * FROM AZIENDE WHERE AziendaTipo<>0", Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockReadOnly)
                 'completa tabella azienda
                 If Rsx.EOF Then
                     Semplificata1 = True
@@ -383,7 +383,7 @@ Errore:
             End If
 
             RsCorrisp = New ADODB.Recordset
-            Call RsCorrisp.Open("SELECT * FROM CORRISPETTIVO WHERE PartitaIVA='" & Replace(PartitaIVA, "'", "''") & "' AND IdDispositivo='" & Replace(IdDispositivo, "'", "''") & "'", Base, 1, 3)
+            Call RsCorrisp.Open("SELECT * FROM CORRISPETTIVO WHERE PartitaIVA='" & Replace(PartitaIVA, "'", "''") & "' AND IdDispositivo='" & Replace(IdDispositivo, "'", "''") & "'", Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
             Call RsCorrisp.AddNew()
             RsCorrisp.Fields("PartitaIVA").Value = PartitaIVA
             RsCorrisp.Fields("IdDispositivo").Value = IdDispositivo
@@ -438,7 +438,7 @@ Errore:
         End
     End Sub
     Function RestituisciCodiceIVABpoint(ByVal Aliquota As Decimal, ByVal Natura As String) As String
-        Dim NomeTabella As ADODB.Recordset
+        Dim RsCodiciIVA As ADODB.Recordset
         Dim Percentuale As String
 
         ' The fallback code is the rate as text in the current culture, or empty for a zero rate.
@@ -449,16 +449,16 @@ Errore:
             Percentuale = Aliquota
         End If
 
-        NomeTabella = New ADODB.Recordset
+        RsCodiciIVA = New ADODB.Recordset
         ' The Decimal rate becomes a culture-formatted string, and ItaToAng turns its comma into
         ' the dot the SQL literal needs. Example: 22,5 becomes 22.5.
-        Call NomeTabella.Open("SELECT * FROM CODICIIVABPOINT WHERE P=" & ItaToAng(Aliquota) & " AND Natura='" & Replace(Natura, "'", "''") & "' AND Prevalente<>0", Base, 1, 1)
-        If Not NomeTabella.EOF Then
-            If Not IsDBNull(NomeTabella.Fields("Codice").Value) Then
-                Percentuale = NomeTabella.Fields("Codice").Value
+        Call RsCodiciIVA.Open("SELECT * FROM CODICIIVABPOINT WHERE P=" & ItaToAng(Aliquota) & " AND Natura='" & Replace(Natura, "'", "''") & "' AND Prevalente<>0", Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockReadOnly)
+        If Not RsCodiciIVA.EOF Then
+            If Not IsDBNull(RsCodiciIVA.Fields("Codice").Value) Then
+                Percentuale = RsCodiciIVA.Fields("Codice").Value
             End If
         End If
-        Call NomeTabella.Close()
+        Call RsCodiciIVA.Close()
         RestituisciCodiceIVABpoint = Percentuale
     End Function
     Public Sub ImportDaXmlForm(ByVal Caso As String, ByVal FormP As Form)

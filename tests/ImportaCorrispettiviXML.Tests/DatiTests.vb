@@ -39,11 +39,11 @@ Public Class DatiTests
         For Each Campo As String In {"AZIENDE.Semplificata", "AZIENDE.Trimestrale", "CORRISPETTIVO.IDFile", "CORRISPETTIVO.Totale"}
             Base.Execute("ALTER TABLE " & Campo.Split("."c)(0) & " DROP COLUMN " & Campo.Split("."c)(1))
         Next
-        Assert.False(VerifiEsistenzaCampo("CORRISPETTIVO", "IDFile"))
+        Assert.False(VerificaEsistenzaCampo("CORRISPETTIVO", "IDFile"))
 
         Assert.True(Conversioni())
 
-        Assert.True(VerifiEsistenzaCampo("AZIENDE", "Semplificata", "Trimestrale"))
+        Assert.True(VerificaEsistenzaCampo("AZIENDE", "Semplificata", "Trimestrale"))
         Assert.Equal({"False|False"}, Leggi("SELECT * FROM AZIENDE", "Semplificata", "Trimestrale"))
         Assert.Equal({"0|122"}, Leggi("SELECT * FROM CORRISPETTIVO", "IDFile", "Totale"))
         Dim Versione As Version = Global.ImportaCorrispettiviXML.My.MyProject.Application.Info.Version
