@@ -41,7 +41,7 @@ Public Class frmEsportaCorrispettivi
                                "IdDispositivo='" & Replace(IdDispositivo, "'", "''") & "' AND " & _
                                "Giorno>=" & DQ(PeriodoEsportazioneDa, "MM/dd/yyyy") & " AND " & _
                                "Giorno<=" & DQ(PeriodoEsportazioneA, "MM/dd/yyyy") _
-                               , BASE, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
+                               , Base, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
 
         ' CSV files are written only when at least one row matches.
         If rsSelezioneCorrispettivi.EOF = False Then

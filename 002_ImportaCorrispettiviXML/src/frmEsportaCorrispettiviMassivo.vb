@@ -59,7 +59,6 @@ Public Class frmEsportaCorrispettiviMassivo
         On Error GoTo errCaricamento
 
         Dim Tbl1 As New ADODB.Recordset
-        Dim TData As New ADODB.Recordset
         Dim liJRow As Janus.Windows.GridEX.GridEXRow
         ' Defaults match the designer: "Semplificata" and "Tutti" start checked.
         Dim StringaFiltro As String = " AND Semplificata<>0"
@@ -248,13 +247,13 @@ errEsportaCSV:
 
         On Error GoTo errEsportaPerBPoint
 
-        Dim ScriviMD As System.IO.StreamWriter
-        Dim ScriviAD As System.IO.StreamWriter
+        Dim ScriviMovim As System.IO.StreamWriter
+        Dim ScriviIvaMov As System.IO.StreamWriter
         Dim liJRow As Janus.Windows.GridEX.GridEXRow
         Dim I As Integer
         Dim SelezionatoAlmenoUno As Boolean
         Dim ZipDestinazione As String
-        Dim StringaZip As String
+        Dim CartellaLocaleTemporanea As String
 
 
         SelezionatoAlmenoUno = False
@@ -288,16 +287,16 @@ errEsportaCSV:
                 If System.IO.File.Exists(ZipDestinazione & "\s2s.zip") Then Kill(ZipDestinazione & "\s2s.zip")
 
                 'cancello la cartella temp
-                StringaZip = Environment.GetEnvironmentVariable("TEMP") & "\BridaVex"
-                If System.IO.Directory.Exists(StringaZip) Then
-                    System.IO.Directory.Delete(StringaZip, True)
+                CartellaLocaleTemporanea = Environment.GetEnvironmentVariable("TEMP") & "\BridaVex"
+                If System.IO.Directory.Exists(CartellaLocaleTemporanea) Then
+                    System.IO.Directory.Delete(CartellaLocaleTemporanea, True)
                 End If
-                System.IO.Directory.CreateDirectory(StringaZip)
+                System.IO.Directory.CreateDirectory(CartellaLocaleTemporanea)
 
                 If System.IO.File.Exists(CartellaLocale & "\ErroriDiFile.txt") Then Kill(CartellaLocale & "\ErroriDiFile.txt")
 
-                If System.IO.File.Exists(StringaZip & "\movim") Then Kill(StringaZip & "\movim")
-                If System.IO.File.Exists(StringaZip & "\ivamov") Then Kill(StringaZip & "\ivamov")
+                If System.IO.File.Exists(CartellaLocaleTemporanea & "\movim") Then Kill(CartellaLocaleTemporanea & "\movim")
+                If System.IO.File.Exists(CartellaLocaleTemporanea & "\ivamov") Then Kill(CartellaLocaleTemporanea & "\ivamov")
 
                 Me.Enabled = False
 
@@ -310,21 +309,21 @@ errEsportaCSV:
                 UiStatusBar.Panels("pgbTempo").ProgressBarMaxValue = (rptcLista.RowCount)
                 ' Both files are shared by every selected company and written by ExportOsraNew.
                 ' ASCII encoding turns any non-ASCII character into '?'.
-                ScriviMD = My.Computer.FileSystem.OpenTextFileWriter(StringaZip & "\movim", False, System.Text.Encoding.ASCII)  'StreamWriter
-                ScriviAD = My.Computer.FileSystem.OpenTextFileWriter(StringaZip & "\ivamov", False, System.Text.Encoding.ASCII)   'StreamWriter
+                ScriviMovim = My.Computer.FileSystem.OpenTextFileWriter(CartellaLocaleTemporanea & "\movim", False, System.Text.Encoding.ASCII)  'StreamWriter
+                ScriviIvaMov = My.Computer.FileSystem.OpenTextFileWriter(CartellaLocaleTemporanea & "\ivamov", False, System.Text.Encoding.ASCII)   'StreamWriter
                 For I = 0 To rptcLista.RowCount - 1
                     UiStatusBar.Panels("pgbTempo").ProgressBarValue = I
                     liJRow = rptcLista.GetRow(I)
                     If liJRow.CheckState = Janus.Windows.GridEX.RowCheckState.Checked Then
                         ' optSemplificata0.Checked is passed as the simplified-regime flag for
                         ' every selected company.
-                        ExportOsraNew(liJRow.Cells("PartitaIVA").Value, liJRow.Cells("IdDispositivo").Value, liJRow.Cells("NRegistro").Value, DataIPeriodo, DataFPeriodo, optSemplificata0.Checked, ScriviMD, ScriviAD)
+                        ExportOsraNew(liJRow.Cells("PartitaIVA").Value, liJRow.Cells("IdDispositivo").Value, liJRow.Cells("NRegistro").Value, DataIPeriodo, DataFPeriodo, optSemplificata0.Checked, ScriviMovim, ScriviIvaMov)
                     End If
                 Next
                 ' The writers must be closed before CreaFile so that movim and ivamov are flushed
                 ' to disk.
-                ScriviMD.Close()
-                ScriviAD.Close()
+                ScriviMovim.Close()
+                ScriviIvaMov.Close()
 
                 ' CreaFile runs only when ProcediConEsportazione is True. Otherwise the user gets
                 ' a failure message and no archive is produced.

@@ -30,7 +30,6 @@ errProcedura:
     Private Sub CaricaListaAziende()
         On Error GoTo errProcedura
         Dim Rs As New ADODB.Recordset
-        Dim Rs_CheckDati As New ADODB.Recordset
         Dim rowLista As Janus.Windows.GridEX.GridEXRow
         ' The default filter is quarterly settlement (Trimestrale<>0). The monthly option selects
         ' Trimestrale=0, and "Tutti" drops the WHERE clause entirely.
@@ -173,7 +172,7 @@ errProcedura:
             strDispositivo = rowLista.Cells("IdDispositivo").Value
             ' DefaultButton2 makes "No" the default answer, so pressing Enter does not delete
             ' anything.
-            If MsgBox("Attenzione! Eliminando l'azienda " & strDenominazione & " verranno eliminati anche tutti i suoi corrispettivi importati dal dispositivo " & strDispositivo & ". Confermi?", CType(MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, MsgBoxStyle), "Eliminazione archivio azienda") = MsgBoxResult.Yes Then
+            If MsgBox("Attenzione! Eliminando l'azienda " & strDenominazione & " verranno eliminati anche tutti i suoi corrispettivi importati dal dispositivo " & strDispositivo & ". Confermi?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Eliminazione archivio azienda") = MsgBoxResult.Yes Then
                 Me.Cursor = Cursors.WaitCursor
                 Dim cmdElimina As New ADODB.Command
                 cmdElimina.ActiveConnection = Base
@@ -207,7 +206,7 @@ errProcedura:
 
     Private Sub lblSalvataggio_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblSalvataggio.LinkClicked
         Try
-            If MsgBox("Attenzione, il programma verrà chiuso, vuoi continuare?", CType(MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, MsgBoxStyle), "Controllo:") = MsgBoxResult.Yes Then
+            If MsgBox("Attenzione, il programma verrà chiuso, vuoi continuare?", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Controllo:") = MsgBoxResult.Yes Then
                 ' If the backup tool is not next to the executable, nothing happens and the
                 ' program stays open.
                 If System.IO.File.Exists(Application.StartupPath & "\" & "ZallaFenBackup.exe") Then
@@ -241,7 +240,7 @@ errProcedura:
 
     Private Sub lblRipristino_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblRipristino.LinkClicked
         Try
-            If MsgBox("Attenzione, il programma verrà chiuso, vuoi continuare?", CType(MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, MsgBoxStyle), "Controllo:") = MsgBoxResult.Yes Then
+            If MsgBox("Attenzione, il programma verrà chiuso, vuoi continuare?", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Controllo:") = MsgBoxResult.Yes Then
                 If System.IO.File.Exists(Application.StartupPath & "\" & "ZallaFenBackup.exe") Then
                     Try
                         Base.Close()

@@ -1,5 +1,4 @@
-Imports System.globalization
-Imports System.Data.OleDb
+Imports System.Globalization
 Public Class frmTabelleCodiciIVA
 
 #Region "Dichiarazioni UI"
@@ -56,7 +55,6 @@ Public Class frmTabelleCodiciIVA
         'ListaTabella
         'On Error GoTo L0
         Dim objDatiEsistenti As New ADODB.Recordset
-        Dim CmdDatiEsistenti As OleDbDataAdapter
         Dim dsDatiEsistenti As DataSet
         ' The form stays disabled while the grid reloads, so no command can run against a
         ' half-filled list.
@@ -64,7 +62,6 @@ Public Class frmTabelleCodiciIVA
         Cursor.Current = Cursors.WaitCursor
 
         'carico la tabella dal recordset objDatiEsistenti (Fill)
-        CmdDatiEsistenti = New OleDbDataAdapter
         dsDatiEsistenti = New DataSet
 
         objDatiEsistenti.Open("SELECT * FROM CODICIIVABPOINT ORDER BY Codice", Base, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
@@ -87,14 +84,13 @@ L0:
     Private Sub Salva()
         'On Error GoTo L0
         Dim ObjGesTabella As New ADODB.Recordset
-        Dim obj As New ADODB.Recordset
 
         If ControllaDati() = False Then Exit Sub
 
         If chkPrevalente.Checked Then
             ' When this code is marked preferred, clear the flag on every row with the same rate
             ' and nature first, so each rate/nature pair keeps only one preferred code. This row
-            ' is cleared too and set again at 559.
+            ' is cleared too and set again below from chkPrevalente.
             Base.Execute("UPDATE CODICIIVABPOINT SET Prevalente=0 WHERE P=" & ItaToAng(txtP.Value) & " AND Natura='" & cmbNatura.SelectedValue & "'")
         End If
 
@@ -171,8 +167,7 @@ L0:
         ControllaDati = True
         If Trim(txtCodice.Text) = "" Then
             MsgBox("Campo Codice obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
-            ' Assigning 0 to a Boolean result makes it False.
-            ControllaDati = 0
+            ControllaDati = False
             txtCodice.Focus()
             Exit Function
         Else
@@ -180,21 +175,21 @@ L0:
             ' this value that can reach this check.
             If txtCodice.Text = "***" Then
                 MsgBox("Codice non utilizzabile.", MsgBoxStyle.Exclamation, "Controllo Dati")
-                ControllaDati = 0
+                ControllaDati = False
                 txtCodice.Focus()
                 Exit Function
             End If
         End If
         If Trim(txtDescrizione.Text) = "" Then
             MsgBox("Campo Descrizione obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
-            ControllaDati = 0
+            ControllaDati = False
             txtDescrizione.Focus()
             Exit Function
         End If
 
         If txtP.Value > 100 Then
             MsgBox("Aliquota iva superiore a 100.", MsgBoxStyle.Exclamation, "Controllo")
-            ControllaDati = 0
+            ControllaDati = False
             txtP.Focus()
             Exit Function
         End If
@@ -205,7 +200,7 @@ L0:
             Select Case cmbNatura.SelectedValue
                 Case "N1", "N2", "N3", "N4", "N5", "N7"
                     MsgBox("Per la Natura scelta l'aliquota iva deve essere 0.", MsgBoxStyle.Exclamation, "Controllo")
-                    ControllaDati = 0
+                    ControllaDati = False
                     txtP.Focus()
                     Exit Function
             End Select
@@ -224,7 +219,7 @@ L0:
         End Select
     End Function
 
-    Private Sub rptcLista_RowDoubleClick(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowActionEventArgs) Handles rptcListaTabella.RowDoubleClick
+    Private Sub rptcListaTabella_RowDoubleClick(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowActionEventArgs) Handles rptcListaTabella.RowDoubleClick
         If rptcListaTabella.RowCount = 0 Then Exit Sub
         ' The code is read from the second grid cell, which relies on the column order of the
         ' layout. The lookup in txtCodice_LostFocus then loads the other fields.

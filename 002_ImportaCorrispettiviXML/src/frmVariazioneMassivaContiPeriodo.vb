@@ -2,15 +2,15 @@ Imports System.Diagnostics.EventLog
 Imports Janus.Windows.GridEX
 Imports ADODB
 Public Class frmVariazioneMassivaContiPeriodo
-    Private PeridoDA As Date
-    Private PeridoA As Date
+    Private PeriodoDa As Date
+    Private PeriodoA As Date
     ''' <summary>
     ''' This stores the period that the update uses, so it must run before the button is
     ''' clicked.
     ''' </summary>
-    Sub RichiamaVariazioneMassivaConti(ByVal rPeridoDA As Date, ByVal rPeridoA As Date, ByVal CassaPrincipale As String, ByVal RicavoPrincipale As String, ByVal CentroCosto As String)
-        PeridoDA = rPeridoDA
-        PeridoA = rPeridoA
+    Sub RichiamaVariazioneMassivaConti(ByVal rPeriodoDa As Date, ByVal rPeriodoA As Date, ByVal CassaPrincipale As String, ByVal RicavoPrincipale As String, ByVal CentroCosto As String)
+        PeriodoDa = rPeriodoDa
+        PeriodoA = rPeriodoA
         stbModello.Panels("lblAzienda").Visible = True
         stbModello.Panels("lblAzienda").Text = PartitaIVA & " - Dispositivo: " & IdDispositivo
         stbModello.Panels("pgbTempo").Visible = False
@@ -27,8 +27,8 @@ Public Class frmVariazioneMassivaContiPeriodo
         RsTmp.Open("SELECT Aliquota" & " FROM CORRISPETTIVO" &
             " WHERE PartitaIVA='" & Replace(PartitaIVA, "'", "''") & "'" &
             " AND IdDispositivo='" & Replace(IdDispositivo, "'", "''") & "'" &
-            " AND Giorno>=#" & Format(PeridoDA, "MM/dd/yyyy") & "#" &
-            " AND Giorno<=#" & Format(PeridoA, "MM/dd/yyyy") & "#" &
+            " AND Giorno>=#" & Format(PeriodoDa, "MM/dd/yyyy") & "#" &
+            " AND Giorno<=#" & Format(PeriodoA, "MM/dd/yyyy") & "#" &
             " AND Aliquota<>0 GROUP BY Aliquota",
         Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockReadOnly)
         Do Until RsTmp.EOF
@@ -53,8 +53,8 @@ Public Class frmVariazioneMassivaContiPeriodo
             RsTmp.Open("SELECT *" & " FROM CORRISPETTIVO" &
                 " WHERE PartitaIVA='" & Replace(PartitaIVA, "'", "''") & "'" &
                 " AND IdDispositivo='" & Replace(IdDispositivo, "'", "''") & "'" &
-                " AND Giorno>=#" & Format(PeridoDA, "MM/dd/yyyy") & "#" &
-                " AND Giorno<=#" & Format(PeridoA, "MM/dd/yyyy") & "#",
+                " AND Giorno>=#" & Format(PeriodoDa, "MM/dd/yyyy") & "#" &
+                " AND Giorno<=#" & Format(PeriodoA, "MM/dd/yyyy") & "#",
             Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
             Do Until RsTmp.EOF
                 If chkCassa.Checked = True Then
