@@ -34,10 +34,10 @@ Friend Module Ambiente
 
     Private Function FileSchema() As String
         Dim Cartella As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Cartella.FullName, "002_ImportaCorrispettiviXML", "src", "DatiIMPCORXML.sql"))
+        Do Until File.Exists(Path.Combine(Cartella.FullName, "src", "ImportaCorrispettiviXML", "DatiIMPCORXML.sql"))
             Cartella = Cartella.Parent
         Loop
-        Return Path.Combine(Cartella.FullName, "002_ImportaCorrispettiviXML", "src", "DatiIMPCORXML.sql")
+        Return Path.Combine(Cartella.FullName, "src", "ImportaCorrispettiviXML", "DatiIMPCORXML.sql")
     End Function
 
     ''' <summary>
